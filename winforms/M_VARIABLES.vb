@@ -13,6 +13,17 @@ Module M_VARIABLES
 
     Public FF_LOG As New StringBuilder
     Public c As Integer
+    ''' <summary>
+    ''' The input routines' name for c: the job slot being scanned and the count of jobs added.
+    ''' </summary>
+    Public Property FILE_INDEX As Integer
+        Get
+            Return c
+        End Get
+        Set(value As Integer)
+            c = value
+        End Set
+    End Property
     Public B4 As B4_SETTINGS
     Public PROFILE_GLOBAL As M_PROFILES.PROFILE
     Public INPUT_DIALOG_INDEX As Integer
@@ -27,6 +38,14 @@ Module M_VARIABLES
     Public INPUT_JOB_LIST_COUNT As Integer
     Public MOVIE() As ACTIVE_FILE
     Public TRACK As JOB_TRACKS
+
+    ''' <summary>
+    ''' ISO 639-2 codes as ffprobe reports a stream language, with their English and native names
+    ''' at the same index.
+    ''' </summary>
+    Public ISO369_CODE() As String = {"ara", "bul", "chi", "cze", "dan", "dut", "eng", "est", "fin", "fre", "ger", "gre", "heb", "hin", "hrv", "hun", "ice", "ind", "ita", "jpn", "kor", "lav", "lit", "may", "nor", "per", "pol", "por", "rum", "rus", "slo", "slv", "spa", "srp", "swe", "tha", "tur", "ukr", "und", "vie"}
+    Public ISO369_ENGLISH() As String = {"Arabic", "Bulgarian", "Chinese", "Czech", "Danish", "Dutch", "English", "Estonian", "Finnish", "French", "German", "Greek", "Hebrew", "Hindi", "Croatian", "Hungarian", "Icelandic", "Indonesian", "Italian", "Japanese", "Korean", "Latvian", "Lithuanian", "Malay", "Norwegian", "Persian", "Polish", "Portuguese", "Romanian", "Russian", "Slovak", "Slovenian", "Spanish", "Serbian", "Swedish", "Thai", "Turkish", "Ukrainian", "Undetermined", "Vietnamese"}
+    Public ISO369_NATIVE() As String = {"العربية", "български", "中文", "čeština", "dansk", "Nederlands", "English", "eesti", "suomi", "français", "Deutsch", "ελληνικά", "עברית", "हिन्दी", "hrvatski", "magyar", "íslenska", "Bahasa Indonesia", "italiano", "日本語", "한국어", "latviešu", "lietuvių", "Bahasa Melayu", "norsk", "فارسی", "polski", "português", "română", "русский", "slovenčina", "slovenščina", "español", "српски", "svenska", "ไทย", "Türkçe", "українська", "undetermined", "Tiếng Việt"}
 
     ''' <summary>
     ''' This is a value type. Copying MOVIE(i) into a local and changing the copy leaves the array

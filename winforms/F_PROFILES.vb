@@ -45,7 +45,7 @@ Public Class F_PROFILES
     Private Sub F_PROFILES_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
         T_FADE_START(F_FADE.FADE_OUT)
         While Opacity > 0
-            Thread.Sleep(10)
+            Threading.Thread.Sleep(10)
             Application.DoEvents()
         End While
         BUTTONS(APP.FORM_HIDE)

@@ -479,7 +479,7 @@ Module M_INPUT
     ''' alone does not match. Codec names are lowercased before their checks, format names are not.
     ''' </summary>
     Private Function SUPPORTED_F(TYPE As String) As Boolean
-        For Each FORMAT In TXT_VALID_FORMAT.FORMAT
+        For Each FORMAT As String In TXT_VALID_FORMAT.FORMAT
             If TYPE = FORMAT Then Return True
         Next
         Return False

@@ -1,0 +1,3 @@
+Public Class UC_JOB
+
+End Class

@@ -1,0 +1,3 @@
+Public Class UC_TRACK_A_HEADER
+
+End Class

@@ -1,0 +1,3 @@
+Public Class UC_TRACK_S_HEADER
+
+End Class
