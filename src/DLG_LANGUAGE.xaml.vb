@@ -24,7 +24,7 @@ Public Class DLG_LANGUAGE
             Case LT.SUBTITLE
                 UCS.Settings_Subtitle_Language = CInt(LANGUAGE_COMBO.SelectedIndex)
             Case LT.TRACK
-                UCS.Settings_Track_Language = CInt(LANGUAGE_COMBO.SelectedIndex)
+                UCS.Settings_Subtitle_Language_Imported = CInt(LANGUAGE_COMBO.SelectedIndex)
         End Select
     End Sub
 

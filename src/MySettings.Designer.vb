@@ -1,18 +1,9 @@
 Option Strict On
 Option Explicit On
 
-<Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "15.9.0.0"), _
- Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
+Namespace My
 Partial Friend NotInheritable Class MySettings
     Inherits Global.System.Configuration.ApplicationSettingsBase
-
-    Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings), MySettings)
-
-    Public Shared ReadOnly Property [Default]() As MySettings
-        Get
-            Return defaultInstance
-        End Get
-    End Property
 
     <Global.System.Configuration.UserScopedSettingAttribute(), _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
@@ -567,3 +558,4 @@ Partial Friend NotInheritable Class MySettings
     End Property
 
 End Class
+End Namespace

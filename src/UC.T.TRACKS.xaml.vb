@@ -12,7 +12,7 @@ Public Class UC_T_TRACKS
     ''' replaces it.
     ''' </summary>
     Private Sub FILE_TITLE_Click(sender As Object, e As RoutedEventArgs) Handles FILE_TITLE.Click
-        Me.FILE_TITLE_VALUE.Text = JOB(Me.Job_ID).Input.Format.Title
+        Me.FILE_TITLE_VALUE.Text = JOB(Me.Job_ID).InputFormat.Title
         Me.FILE_TITLE_VALUE.Visibility = System.Windows.Visibility.Visible
         Me.FILE_TITLE_VALUE.Focus()
         Me.FILE_TITLE_VALUE.Select(0, Me.FILE_TITLE_VALUE.Text.Length)
@@ -23,8 +23,8 @@ Public Class UC_T_TRACKS
     ''' </summary>
     Private Sub FILE_TITLE_VALUE_KeyDown(sender As Object, e As Input.KeyEventArgs) Handles FILE_TITLE_VALUE.KeyDown
         If e.Key = Input.Key.Enter Then
-            JOB(Me.Job_ID).Input.Format.Title = Me.FILE_TITLE_VALUE.Text
-            Me.FILE_TITLE.Content = JOB(Me.Job_ID).Input.Format.Title.ToUpper
+            JOB(Me.Job_ID).InputFormat.Title = Me.FILE_TITLE_VALUE.Text
+            Me.FILE_TITLE.Content = JOB(Me.Job_ID).InputFormat.Title.ToUpper
             Me.FILE_TITLE_VALUE.Visibility = System.Windows.Visibility.Hidden
         End If
     End Sub
