@@ -75,7 +75,7 @@ Friend Module UI
         If Not STARTED Then
             STARTED = True
             Directory.CreateDirectory(TEMP)
-            Environment.CurrentDirectory = Path.GetDirectoryName(GetType(UI).Assembly.Location)
+            Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
             M_VARIABLES.DATA_FOLDER = Path.Combine(TEMP, "data")
             SETTINGS.FOLDER_OUTPUT = Path.Combine(TEMP, "out")
             Directory.CreateDirectory(SETTINGS.FOLDER_OUTPUT)
@@ -94,6 +94,73 @@ Friend Module UI
             If P.ExitCode <> 0 Then Throw New Exception("ffmpeg could not make " & NAME)
         End Using
         Return FILE
+    End Function
+
+    ''' <summary>Raises a control's Click, as a click on it does.</summary>
+    Public Sub CLICK(C As Control)
+        C.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Presses and releases a header button of MAIN, whose work runs on MouseUp.</summary>
+    Public Sub PRESS(C As Control)
+        Dim E As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+        C.GetType().GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {E})
+        C.GetType().GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {E})
+    End Sub
+
+    ''' <summary>Drops files on MAIN and waits for the scan to end.</summary>
+    Public Sub DROP(ParamArray FILES As String())
+        Dim M = MAIN_FORM()
+        Dim E As New DragEventArgs(New DataObject(DataFormats.FileDrop, FILES), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
+        M.GetType().GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {E})
+        WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_INPUT Is Nothing)
+    End Sub
+
+    ''' <summary>Empties the job list on the next load, as after a finished run.</summary>
+    Public Sub FRESH()
+        MAIN_FORM()
+        INPUT_JOB_LIST_COUNT = c
+    End Sub
+
+    ''' <summary>Presses START and waits for the queue to end.</summary>
+    Public Sub START()
+        PRESS(MAIN_FORM().B_START)
+        WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_OUTPUT Is Nothing, 120)
+    End Sub
+
+    ''' <summary>The streams of a file as "codec:type[:channels]", in order.</summary>
+    Public Function PROBE(FILE As String) As String()
+        Dim INFO As New ProcessStartInfo("ffprobe", "-v error -show_entries stream=codec_type,codec_name,channels -of csv=p=0 """ & FILE & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using P As Process = Process.Start(INFO)
+            Dim TEXT As String = P.StandardOutput.ReadToEnd()
+            P.WaitForExit()
+            Return TEXT.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(L) L.Trim().Replace(",", ":").TrimEnd(":"c)).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>The top-level atoms of an MP4 file, in order.</summary>
+    Public Function ATOMS(FILE As String) As List(Of String)
+        Dim LIST As New List(Of String)
+        Using R As New BinaryReader(IO.File.OpenRead(FILE))
+            Do While R.BaseStream.Position + 8 <= R.BaseStream.Length
+                Dim START As Long = R.BaseStream.Position
+                Dim B = R.ReadBytes(8)
+                Dim SIZE As Long = (CLng(B(0)) << 24) Or (CLng(B(1)) << 16) Or (CLng(B(2)) << 8) Or B(3)
+                LIST.Add(Text.Encoding.ASCII.GetString(B, 4, 4))
+                If SIZE = 1 Then
+                    Dim L = R.ReadBytes(8)
+                    SIZE = 0
+                    For Each X In L : SIZE = (SIZE << 8) Or X : Next
+                End If
+                If SIZE < 8 Then Exit Do
+                R.BaseStream.Position = START + SIZE
+            Loop
+        End Using
+        Return LIST
+    End Function
+
+    Public Function OUTPUT_OF(J As Integer) As String
+        Return Path.Combine(MOVIE(J).OUTPUT.FOLDER, MOVIE(J).OUTPUT.FILE)
     End Function
 
     Public Const VIDEO As String = "-f lavfi -i testsrc=size=320x240:rate=25:duration=2 -f lavfi -i sine=frequency=440:duration=2"
