@@ -600,6 +600,9 @@ Module M_OUTPUT
 
         ' ▶ APPEND VARIABLES
         Dim MULTIPLE As String = String.Empty
+        ' N counts the audio streams mapped so far: the place of the next one among the output's
+        ' audio streams.
+        Dim N As Integer = 0
         For A = 0 To MOVIE(J).AUDIO_STREAMS - 1
 
             ' ▶ FIND EACH ENABLED AUDIO STREAM INDEX
@@ -612,30 +615,30 @@ Module M_OUTPUT
                     '        -2 for 2 channel stereo
                     Dim MAP As String = " -map 0:" + MOVIE(J).AUDIO(A).STREAM.ToString
                     Dim CHANNELS As String = String.Empty
-                    ' The ":INDEX" specifiers address the Nth audio stream of the output, so INDEX
-                    ' must match the stream's place among the mapped audio streams.
-                    CHANNELS = " -ac:" + MOVIE(J).AUDIO(A).INDEX.ToString + " 2"
+                    ' The ":a:N" specifiers address the Nth audio stream of the output.
+                    CHANNELS = " -ac:a:" + N.ToString + " 2"
 
                     ' ▶ APPEND CLI INTEGER FOR BITRATE
                     Dim BPS As String = String.Empty
                     Select Case MOVIE(J).AUDIO(A).BPS
-                        Case A_BPS.K224 : BPS = " -b:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " 224k"
-                        Case A_BPS.K192 : BPS = " -b:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " 192k"
-                        Case A_BPS.K160 : BPS = " -b:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " 160k"
-                        Case A_BPS.K128 : BPS = " -b:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " 128k"
-                        Case Else : BPS = " -b:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " 96k"
+                        Case A_BPS.K224 : BPS = " -b:a:" + N.ToString + " 224k"
+                        Case A_BPS.K192 : BPS = " -b:a:" + N.ToString + " 192k"
+                        Case A_BPS.K160 : BPS = " -b:a:" + N.ToString + " 160k"
+                        Case A_BPS.K128 : BPS = " -b:a:" + N.ToString + " 128k"
+                        Case Else : BPS = " -b:a:" + N.ToString + " 96k"
                     End Select
 
                     ' ▶ APPEND CLI INTEGER FOR DAN (DYNAMIC AUDIO NORMALIZER)
                     Dim DAN As String = String.Empty
-                    If MOVIE(J).AUDIO(A).DAN = 0 Then DAN = " -filter:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " " + Chr(34) + "dynaudnorm=p=0.90:n=false:s=10" + Chr(34)
+                    If MOVIE(J).AUDIO(A).DAN = 0 Then DAN = " -filter:a:" + N.ToString + " " + Chr(34) + "dynaudnorm=p=0.90:n=false:s=10" + Chr(34)
 
                     ' ▶ APPEND CLI INTEGER FOR AUDIO
                     Select Case MOVIE(J).AUDIO(A).CODEC
-                        Case A_CODEC.AAC : MULTIPLE += MAP + " -c:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " aac" + CHANNELS + BPS + DAN
-                        Case A_CODEC.MP3 : MULTIPLE += MAP + " -c:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " libmp3lame" + CHANNELS + BPS + DAN
-                        Case Else : MULTIPLE += MAP + " -c:a:" + MOVIE(J).AUDIO(A).INDEX.ToString + " copy"
+                        Case A_CODEC.AAC : MULTIPLE += MAP + " -c:a:" + N.ToString + " aac" + CHANNELS + BPS + DAN
+                        Case A_CODEC.MP3 : MULTIPLE += MAP + " -c:a:" + N.ToString + " libmp3lame" + CHANNELS + BPS + DAN
+                        Case Else : MULTIPLE += MAP + " -c:a:" + N.ToString + " copy"
                     End Select
+                    N += 1
 
                 End If
 
@@ -711,6 +714,8 @@ Module M_OUTPUT
 
         ' ▶ APPEND VARIABLES
         Dim MULTIPLE As String = String.Empty
+        ' N counts the subtitle streams mapped so far.
+        Dim N As Integer = 0
         For S = 0 To MOVIE(J).SUBTITLE_STREAMS - 1
 
             ' ▶ FIND EACH ENABLED SUBTITLE STREAM INDEX
@@ -726,20 +731,20 @@ Module M_OUTPUT
                         ' ▶ MP4
                         Case 0
                             Select Case MOVIE(J).SUBTITLE(S).CODEC_NAME_SHORT
-                                ' The ":INDEX" specifier addresses the Nth subtitle stream of the
-                                ' output, so INDEX must match the map order.
-                                Case "mov_text" : MULTIPLE += MAP + " -c:s:" + MOVIE(J).SUBTITLE(S).INDEX.ToString + " srt"
-                                Case Else : MULTIPLE += MAP + " -c:s:" + MOVIE(J).SUBTITLE(S).INDEX.ToString + " copy"
+                                ' The ":N" specifier addresses the Nth subtitle stream of the output.
+                                Case "mov_text" : MULTIPLE += MAP + " -c:s:" + N.ToString + " srt"
+                                Case Else : MULTIPLE += MAP + " -c:s:" + N.ToString + " copy"
                             End Select
 
                         ' ▶ MKV
                         Case Else
                             Select Case MOVIE(J).SUBTITLE(S).CODEC_NAME_SHORT
-                                Case "mov_text" : MULTIPLE += MAP + " -c:s:" + MOVIE(J).SUBTITLE(S).INDEX.ToString + " copy"
-                                Case Else : MULTIPLE += MAP + " -c:s:" + MOVIE(J).SUBTITLE(S).INDEX.ToString + " mov_text"
+                                Case "mov_text" : MULTIPLE += MAP + " -c:s:" + N.ToString + " copy"
+                                Case Else : MULTIPLE += MAP + " -c:s:" + N.ToString + " mov_text"
                             End Select
 
                     End Select
+                    N += 1
 
                 End If
 

@@ -1,0 +1,57 @@
+''' <summary>Conversion of several enabled audio and subtitle tracks, set in F_TRACKS.</summary>
+Public Class T_OUTPUT
+
+    ''' <summary>Opens F_TRACKS for job 0 and runs STEPS in it once it shows.</summary>
+    Private Sub IN_TRACKS(STEPS As Action)
+        Dim T As New Timer With {.Interval = 50}
+        AddHandler T.Tick, Sub()
+                               If Not F.F_TRACKS.Visible Then Exit Sub
+                               T.Stop()
+                               STEPS()
+                               UI.CLICK(F.F_TRACKS.B_RETURN)
+                           End Sub
+        T.Start()
+        UI.CLICK(MOVIE(0).JOB.B_INPUT)
+    End Sub
+
+    <Fact>
+    Public Sub THE_FIRST_AND_THIRD_AUDIO_TRACKS_GET_THEIR_OWN_CODECS_AND_TWO_CHANNELS()
+        Dim INPUT As String = UI.MEDIA("audio-3.mkv", UI.VIDEO & " -f lavfi -i sine=frequency=660:duration=2 -f lavfi -i sine=frequency=880:duration=2 -map 0 -map 1 -map 2 -map 3 -c:v libx264 -c:a ac3")
+        UI.Run(Sub()
+                   UI.FRESH()
+                   B4.AUDIO_DEFAULT = SELECTION.ALL
+                   UI.DROP(INPUT)
+                   IN_TRACKS(Sub()
+                                 UI.CLICK(TRACK.AUDIO(1).B_TRACK)
+                                 UI.CLICK(TRACK.AUDIO(0).B_CODEC)
+                                 UI.CLICK(F.F_TRACKS.Controls.OfType(Of Button)().First(Function(B) B.Text = "AAC"))
+                             End Sub)
+                   Assert.Equal(A_CODEC.AAC, MOVIE(0).AUDIO(0).CODEC)
+                   Assert.Equal("AAC", TRACK.AUDIO(0).B_CODEC.Text)
+                   UI.START()
+                   Assert.Equal({"h264:video", "aac:audio:2", "mp3:audio:2"}, UI.PROBE(UI.OUTPUT_OF(0)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub THE_FIRST_AND_THIRD_SUBTITLE_TRACKS_GET_THE_CODEC_THE_CONTAINER_NEEDS()
+        Dim SRT As String = Path.Combine(UI.TEMP, "sub.srt")
+        Directory.CreateDirectory(UI.TEMP)
+        File.WriteAllText(SRT, "1" & vbLf & "00:00:00,000 --> 00:00:01,000" & vbLf & "HELLO" & vbLf)
+        Dim INPUT As String = UI.MEDIA("subtitle-3.mkv", UI.VIDEO & " -i """ & SRT & """ -i """ & SRT & """ -i """ & SRT & """ -map 0 -map 1 -map 2 -map 3 -map 4 -c:v libx264 -c:a ac3 -c:s srt")
+        UI.Run(Sub()
+                   UI.FRESH()
+                   B4.AUDIO_DEFAULT = SELECTION.FIRST
+                   B4.SUBTITLE_DEFAULT = SELECTION.ALL
+                   Try
+                       UI.DROP(INPUT)
+                   Finally
+                       B4.SUBTITLE_DEFAULT = SELECTION.NONE
+                   End Try
+                   IN_TRACKS(Sub() UI.CLICK(TRACK.SUBTITLE(1).B_TRACK))
+                   UI.START()
+                   Assert.Equal({"h264:video", "mp3:audio:2", "subrip:subtitle", "subrip:subtitle"}, UI.PROBE(UI.OUTPUT_OF(0)))
+               End Sub)
+    End Sub
+
+End Class
