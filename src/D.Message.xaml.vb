@@ -18,6 +18,7 @@ Class _Message
         ' the dialog. Example: a main window with Left 200 and Width 1000 and this 480-wide dialog
         ' give Left = 200 + 500 - 240 = 460.
         Me.Left = Application.Current.MainWindow.Left + ((Application.Current.MainWindow.Width / 2) - (Me.Width / 2))
+        Me.Opacity = 1
 
     End Sub
     ''' <summary>

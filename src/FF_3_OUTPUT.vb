@@ -154,6 +154,9 @@ Module FF_3_OUTPUT
                             ' time left. For example, 60 s elapsed with 120 s encoded of 3600
                             ' gives 60 / 120 * 3480 = 1740 s.
                             Progress_ETA = (progress_up_time.TotalSeconds / Progress_Current_Time) * (JOB(OutputID).InputFormat.Duration - Progress_Current_Time)
+                            ' The first line has time=00:00:00.00, which makes the ETA infinite:
+                            ' kept within 0..35999 s so the H:mm:ss display never exceeds 9:59:59.
+                            Progress_ETA = Math.Min(Math.Max(Progress_ETA, 0), 35999)
                             ' Assigning to an Integer rounds rather than truncates. For example,
                             ' 120 / 3600 * 100 = 3.33 becomes 3.
                             Progress_Percentage = Progress_Current_Time / JOB(OutputID).InputFormat.Duration * 100

@@ -36,6 +36,7 @@ Partial Public Class _Filters
         ' 150 high gives 100 + 300 - 75 = 325.
         Me.Top = Application.Current.MainWindow.Top + Application.Current.MainWindow.Height / 2 - Me.Height / 2
         Me.Left = Application.Current.MainWindow.Left + Application.Current.MainWindow.Width / 2 - Me.Width / 2
+        Me.Opacity = 1
         NORM_VALUE.Focus()
         ' Selecting the whole text lets the first typed digit replace the current value.
         NORM_VALUE.Select(0, NORM_VALUE.Text.Length)

@@ -31,6 +31,7 @@ Partial Public Class _Language : Inherits Window
         ' Height 600 gives 100 + 300 - 100 = 300.
         Me.Top = Application.Current.MainWindow.Top + (Application.Current.MainWindow.Height) / 2 - Me.Height / 2
         Me.Left = Application.Current.MainWindow.Left + (Application.Current.MainWindow.Width) / 2 - Me.Width / 2
+        Me.Opacity = 1
     End Sub
 
     Private Sub BUTTON_EXIT_Click(sender As Object, e As RoutedEventArgs) Handles BUTTON_EXIT.Click

@@ -1,3 +1,7 @@
+Imports System.Windows
+Imports System.Windows.Input
+Imports System.Windows.Media
+
 ''' <summary>
 ''' A job row in MainWindow.LISTBOX_JOBS: the probed input, its tracks and the output FF_3_OUTPUT
 ''' writes. Tag is the job's index in JOB.
@@ -14,6 +18,36 @@ Public Class _Job
     Public TrackAudio As New List(Of _Audio)
     Public TrackSubtitle As New List(Of _Subtitle)
     Public TrackAttachment As New List(Of _Attachment)
+
+    ''' <summary>
+    ''' A track button shows the track editor UCT for this job in MainWindow.BODY, as BUTTON_PROFILES
+    ''' shows UCP; its BUTTON_EXIT goes back to the job list.
+    ''' </summary>
+    Private Sub TRACKS_Click(sender As Object, e As RoutedEventArgs) Handles A01.Click, A02.Click, A03.Click, A04.Click, A05.Click, A06.Click, A07.Click, A08.Click, A09.Click, A10.Click, A11.Click, A12.Click, A13.Click, A14.Click, A15.Click, A16.Click,
+                                                                          S01.Click, S02.Click, S03.Click, S04.Click, S05.Click, S06.Click, S07.Click, S08.Click, S09.Click, S10.Click, S11.Click, S12.Click, S13.Click, S14.Click, S15.Click, S16.Click
+        Dim M As MainWindow = CType(Application.Current.MainWindow, MainWindow)
+        If UCP.IsLoaded = True Then M.BODY.Children.Remove(UCP)
+        If UCS.IsLoaded = True Then M.BODY.Children.Remove(UCS)
+        If UCT.IsLoaded = False Then M.BODY.Children.Add(UCT)
+        UCT.ID = Tag
+        UCT.Tracks_Display()
+        M.LISTBOX_JOBS.Visibility = Visibility.Hidden
+        UCT.LISTBOX_TRACKS.Visibility = Visibility.Visible
+    End Sub
+
+    ' Switches the job on or off: MediumSeaGreen on, Crimson off.
+    Private Sub JOB_ENABLED_DISABLED_MouseLeftButtonUp(sender As Object, e As MouseButtonEventArgs) Handles JOB_ENABLED_DISABLED.MouseLeftButtonUp
+        Enabled = Not Enabled
+        JOB_ENABLED_DISABLED.Fill = If(Enabled, Brushes.MediumSeaGreen, Brushes.Crimson)
+    End Sub
+
+    ' A subtitle file dropped on the row is imported into this job; the list's own drop, which
+    ' loads videos, does not see it.
+    Private Sub _Job_Drop(sender As Object, e As DragEventArgs) Handles Me.Drop
+        If Not e.Data.GetDataPresent(DataFormats.FileDrop) Then Exit Sub
+        e.Handled = True
+        FF_2_IMPORT.Import_Start(Tag, CType(e.Data.GetData(DataFormats.FileDrop), String())(0))
+    End Sub
 
     Public Class _Input
         Public File As String

@@ -40,6 +40,25 @@ Public Class _Audio
 
 #End Region
 
+#Region "DISPLAY"
+    ''' <summary>
+    ''' Draws the row from its own Input and Output, with the colours the click handlers use.
+    ''' </summary>
+    Public Sub Track_Display()
+        TRACK_INPUT_CODEC.Text = Input.Codec.ToUpper
+        TRACK_INPUT_CHANNELS.Text = $"{Input.Channels} CH"
+        TRACK_INPUT_HZ.Text = $"{Input.Frequency} HZ"
+        TRACK_INPUT_BITRATE.Text = $"{Input.Bitrate} K"
+        TRACK_INPUT_LANGUAGE.Text = Input.Language.ToUpper
+        TRACK_CODEC_VALUE.Text = DisplayCodec(Output.Codec)
+        TRACK_CHANNELS_VALUE.Text = DisplayChannels(Output.Channels)
+        TRACK_BITRATE_VALUE.Text = DisplayBitrate(Output.Bitrate)
+        TRACK_FILTER_VALUE.Text = DisplayFilter(Output.Filter)
+        TRACK_ENABLED_NOTIFICATION.Fill = If(Input.Enabled, Brushes.Lime, Brushes.OrangeRed)
+        TRACK_DEFAULT_NOTIFICATION.Fill = New SolidColorBrush(ColorConverter.ConvertFromString(If(Input.DispositionDefault, "#FF515255", "#FF303135")))
+    End Sub
+#End Region
+
 #Region "CONTROL CLICKS"
     ''' <summary>
     ''' Toggles whether the track is included. Both this row's marker and the job's track button

@@ -41,6 +41,26 @@ Public Class _Subtitle
 
     End Structure
 
+    ''' <summary>
+    ''' Draws the row from its own Input, with the colours the click handlers use.
+    ''' </summary>
+    Public Sub Track_Display()
+        SUBTITLE_VALUE.Text = Input.CodecDisplay.ToUpper
+        INFORMATION_VALUE.Text = If(Input.Imported, IO.Path.GetFileName(Input.ImportedPath), Input.Title)
+        LANGUAGE_VALUE.Text = Input.Language.ToUpper
+        CODEC_LONG_VALUE.Text = Input.CodecLong
+        CODEC_LONG_COMPATIBILITY.Text = If(Input.Bitmap, "BITMAP", String.Empty)
+        TRACK_ENABLED_NOTIFICATION.Fill = If(Input.Enabled, Brushes.Lime, Brushes.OrangeRed)
+        TRACK_DEFAULT_NOTIFICATION.Fill = New SolidColorBrush(ColorConverter.ConvertFromString(If(Input.DispositionDefault, "#FF515255", "#FF303135")))
+        If Input.DispositionForced Then
+            TRACK_FORCED.Foreground = Brushes.Lime
+        ElseIf JOB(ID).TrackSubtitle.Exists(Function(Track) Track.Input.DispositionForced) Then
+            TRACK_FORCED.Foreground = Brushes.OrangeRed
+        Else
+            TRACK_FORCED.Foreground = Brushes.DarkGray
+        End If
+    End Sub
+
     Private Sub TRACK_ENABLED_Click(sender As Object, e As RoutedEventArgs) Handles TRACK_ENABLED.Click
 
         Input.Enabled = Not Input.Enabled

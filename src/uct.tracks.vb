@@ -8,6 +8,27 @@ Public Class _Tracks
 	''' </summary>
 	Public Property ID As Integer
 
+	''' <summary>
+	''' Fills the panel for job ID: its file, video and the job's audio and subtitle rows.
+	''' </summary>
+	Public Sub Tracks_Display()
+		FILE_TITLE.Content = JOB(ID).InputFormat.Title
+		FILE_TITLE_VALUE.Visibility = Visibility.Hidden
+		FILE_JOB_VALUE.Text = $"{(ID + 1):00}"
+		FILE_DURATION_VALUE.Text = JOB(ID).InputFormat.DurationText
+		FILE_CODEC_VALUE.Text = $"{JOB(ID).TrackVideo.Codec} {JOB(ID).TrackVideo.Profile}".ToUpper
+		FILE_INFORMATIOAN_VALUE.Text = $"{JOB(ID).TrackVideo.Width}x{JOB(ID).TrackVideo.Height}  {JOB(ID).TrackVideo.FPS:0.000} FPS  {JOB(ID).InputFormat.FileSize} MB"
+		LISTBOX_TRACKS.Items.Clear()
+		For Each AUDIO In JOB(ID).TrackAudio
+			AUDIO.Track_Display()
+			LISTBOX_TRACKS.Items.Add(AUDIO)
+		Next
+		For Each SUBTITLE In JOB(ID).TrackSubtitle
+			SUBTITLE.Track_Display()
+			LISTBOX_TRACKS.Items.Add(SUBTITLE)
+		Next
+	End Sub
+
 	Private Sub FILE_TITLE_Click(sender As Object, e As RoutedEventArgs) Handles FILE_TITLE.Click
 		' Reload from the job each time, so text left uncommitted isn't shown again.
 		FILE_TITLE_VALUE.Text = JOB(ID).InputFormat.Title
