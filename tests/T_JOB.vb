@@ -11,20 +11,13 @@ Public Class T_JOB
                    Assert.Equal(1, c)
                    Assert.True(MOVIE(0).AUDIO(1).ENABLED)
 
-                   Dim T As New Timer With {.Interval = 50}
-                   AddHandler T.Tick, Sub()
-                                          If Not F.F_TRACKS.Visible Then Exit Sub
-                                          T.Stop()
-                                          UI.CLICK(TRACK.AUDIO(1).B_TRACK)
-                                          UI.CLICK(F.F_TRACKS.B_RETURN)
-                                      End Sub
-                   T.Start()
-                   UI.CLICK(MOVIE(0).JOB.B_INPUT)
+                   UI.IN_TRACKS(Sub() UI.CLICK(TRACK.AUDIO(1).B_TRACK))
                    Assert.False(MOVIE(0).AUDIO(1).ENABLED)
 
                    UI.START()
                    Assert.Equal({"h264:video", "mp3:audio:2"}, UI.PROBE(UI.OUTPUT_OF(0)))
                    Assert.Equal("COMPLETED", MOVIE(0).JOB_ENCODE.L_JOB.Text)
+                   Assert.Equal(100, MOVIE(0).JOB_PROGRESS.Percent)
                End Sub)
     End Sub
 

@@ -1,19 +1,6 @@
 ''' <summary>Conversion of several enabled audio and subtitle tracks, set in F_TRACKS.</summary>
 Public Class T_OUTPUT
 
-    ''' <summary>Opens F_TRACKS for job 0 and runs STEPS in it once it shows.</summary>
-    Private Sub IN_TRACKS(STEPS As Action)
-        Dim T As New Timer With {.Interval = 50}
-        AddHandler T.Tick, Sub()
-                               If Not F.F_TRACKS.Visible Then Exit Sub
-                               T.Stop()
-                               STEPS()
-                               UI.CLICK(F.F_TRACKS.B_RETURN)
-                           End Sub
-        T.Start()
-        UI.CLICK(MOVIE(0).JOB.B_INPUT)
-    End Sub
-
     <Fact>
     Public Sub THE_FIRST_AND_THIRD_AUDIO_TRACKS_GET_THEIR_OWN_CODECS_AND_TWO_CHANNELS()
         Dim INPUT As String = UI.MEDIA("audio-3.mkv", UI.VIDEO & " -f lavfi -i sine=frequency=660:duration=2 -f lavfi -i sine=frequency=880:duration=2 -map 0 -map 1 -map 2 -map 3 -c:v libx264 -c:a ac3")
@@ -21,7 +8,7 @@ Public Class T_OUTPUT
                    UI.FRESH()
                    B4.AUDIO_DEFAULT = SELECTION.ALL
                    UI.DROP(INPUT)
-                   IN_TRACKS(Sub()
+                   UI.IN_TRACKS(Sub()
                                  UI.CLICK(TRACK.AUDIO(1).B_TRACK)
                                  UI.CLICK(TRACK.AUDIO(0).B_CODEC)
                                  UI.CLICK(F.F_TRACKS.Controls.OfType(Of Button)().First(Function(B) B.Text = "AAC"))
@@ -48,7 +35,7 @@ Public Class T_OUTPUT
                    Finally
                        B4.SUBTITLE_DEFAULT = SELECTION.NONE
                    End Try
-                   IN_TRACKS(Sub() UI.CLICK(TRACK.SUBTITLE(1).B_TRACK))
+                   UI.IN_TRACKS(Sub() UI.CLICK(TRACK.SUBTITLE(1).B_TRACK))
                    UI.START()
                    Assert.Equal({"h264:video", "mp3:audio:2", "subrip:subtitle", "subrip:subtitle"}, UI.PROBE(UI.OUTPUT_OF(0)))
                End Sub)

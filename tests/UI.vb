@@ -70,7 +70,7 @@ Friend Module UI
         Return BOX4.My.MySettings.Default
     End Function
 
-    ''' <summary>MAIN as the program opens it, on a data folder of its own, once per run.</summary>
+    ''' <summary>MAIN as the program opens it, on a data folder of its own; opened again once closed.</summary>
     Public Function MAIN_FORM() As MAIN
         If Not STARTED Then
             STARTED = True
@@ -79,11 +79,25 @@ Friend Module UI
             M_VARIABLES.DATA_FOLDER = Path.Combine(TEMP, "data")
             SETTINGS.FOLDER_OUTPUT = Path.Combine(TEMP, "out")
             Directory.CreateDirectory(SETTINGS.FOLDER_OUTPUT)
-            BOX4.My.MyProject.Forms.MAIN.Show()
-            WaitFor(Function() BOX4.My.MyProject.Forms.MAIN.Opacity >= 1)
         End If
-        Return BOX4.My.MyProject.Forms.MAIN
+        If Not F.MAIN.Visible Then
+            F.MAIN.Show()
+            WaitFor(Function() F.MAIN.Opacity >= 1)
+        End If
+        Return F.MAIN
     End Function
+
+    ''' <summary>Runs STEPS once FORM shows; FORM is a modal window that SHOW opens.</summary>
+    Public Sub IN_WINDOW(FORM As Func(Of Form), SHOW As Action, STEPS As Action)
+        Dim T As New Timer With {.Interval = 50}
+        AddHandler T.Tick, Sub()
+                               If Not FORM().Visible Then Exit Sub
+                               T.Stop()
+                               STEPS()
+                           End Sub
+        T.Start()
+        SHOW()
+    End Sub
 
     ''' <summary>Makes a media file with ffmpeg; ARGS are its inputs, maps and codecs.</summary>
     Public Function MEDIA(NAME As String, ARGS As String) As String
@@ -95,6 +109,14 @@ Friend Module UI
         End Using
         Return FILE
     End Function
+
+    ''' <summary>Opens F_TRACKS for job 0 and runs STEPS in it.</summary>
+    Public Sub IN_TRACKS(STEPS As Action)
+        IN_WINDOW(Function() F.F_TRACKS, Sub() CLICK(MOVIE(0).JOB.B_INPUT), Sub()
+                                                                                 STEPS()
+                                                                                 CLICK(F.F_TRACKS.B_RETURN)
+                                                                             End Sub)
+    End Sub
 
     ''' <summary>Raises a control's Click, as a click on it does.</summary>
     Public Sub CLICK(C As Control)
@@ -110,11 +132,19 @@ Friend Module UI
 
     ''' <summary>Drops files on MAIN and waits for the scan to end.</summary>
     Public Sub DROP(ParamArray FILES As String())
-        Dim M = MAIN_FORM()
-        Dim E As New DragEventArgs(New DataObject(DataFormats.FileDrop, FILES), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
-        M.GetType().GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {E})
+        DROP_START(FILES)
         WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_INPUT Is Nothing)
     End Sub
+
+    ''' <summary>Drags files over MAIN and drops them; returns the drag's effect.</summary>
+    Public Function DROP_START(FILES As String()) As DragDropEffects
+        Dim M = MAIN_FORM()
+        Dim E As New DragEventArgs(New DataObject(DataFormats.FileDrop, FILES), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+        For Each EVENT_NAME In {"OnDragEnter", "OnDragDrop"}
+            M.GetType().GetMethod(EVENT_NAME, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {E})
+        Next
+        Return E.Effect
+    End Function
 
     ''' <summary>Empties the job list on the next load, as after a finished run.</summary>
     Public Sub FRESH()

@@ -180,6 +180,9 @@ Module M_OUTPUT
                 Threading.Thread.Sleep(50)
                 Application.DoEvents()
             Loop
+            ' HasExited can turn True before the last stderr lines are read; this waits for them,
+            ' so none reaches FF_ERROR_DATA_RECEIVED after the worker is disposed.
+            FF.WaitForExit()
 
         End Using
 
