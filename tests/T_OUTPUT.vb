@@ -41,4 +41,20 @@ Public Class T_OUTPUT
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub STOP_CANCELS_A_RUNNING_CONVERSION()
+        Dim INPUT As String = UI.MEDIA("long.mkv", "-f lavfi -i testsrc=size=64x48:rate=5:duration=600 -f lavfi -i sine=duration=600 -c:v libx264 -c:a ac3")
+        UI.Run(Sub()
+                   UI.FRESH()
+                   B4.AUDIO_DEFAULT = SELECTION.FIRST
+                   UI.DROP(INPUT)
+                   UI.PRESS(UI.MAIN_FORM().B_START)
+                   Assert.Equal(APP.OUTPUT_WORKER, B4_STATE)
+                   Assert.True(UI.MAIN_FORM().B_STOP.Visible)
+                   UI.PRESS(UI.MAIN_FORM().B_STOP)
+                   UI.WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_OUTPUT Is Nothing)
+                   Assert.Equal("CANCELLED!", MOVIE(0).JOB_ENCODE.L_JOB.Text)
+               End Sub)
+    End Sub
+
 End Class
