@@ -68,6 +68,7 @@ Public Class T_SCREENS
                        UI.SETTINGS.FF_THREADS = KEEP.THREADS
                        UI.SETTINGS.AUDIO_DEFAULT = KEEP.AUDIO_DEFAULT
                        UI.SETTINGS.AUDIO_ISO369 = KEEP.AUDIO_ISO369
+                       INITIALISE_SETTINGS()
                    End Try
                End Sub)
     End Sub
