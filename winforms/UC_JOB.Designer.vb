@@ -175,10 +175,10 @@ Partial Class UC_JOB
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(32, Byte), Integer), CType(CType(32, Byte), Integer), CType(CType(32, Byte), Integer))
-        Me.Controls.Add(Me.B_INPUT)
         Me.Controls.Add(Me.L_INPUT)
-        Me.Controls.Add(Me.B_OUTPUT)
         Me.Controls.Add(Me.L_OUTPUT)
+        Me.Controls.Add(Me.B_INPUT)
+        Me.Controls.Add(Me.B_OUTPUT)
         Me.Controls.Add(Me.L_JN)
         Me.Controls.Add(Me.P_JN)
         Me.Controls.Add(Me.B_PROFILE)
