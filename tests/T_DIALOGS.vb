@@ -37,11 +37,11 @@ Public Class T_DIALOGS
                    UI.FRESH()
                    UI.SETTINGS.FOLDER_INPUT = FOLDER
                    ANSWER(M.B_FOLDER)
-                   UI.WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_INPUT Is Nothing)
+                   UI.WAIT_SCAN()
                    Assert.Equal({"a.mov", "b.flv"}, {MOVIE(0).INPUT.FILE, MOVIE(1).INPUT.FILE})
 
                    ANSWER(M.B_FILE, Path.Combine(FOLDER, "b.flv"))
-                   UI.WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_INPUT Is Nothing)
+                   UI.WAIT_SCAN()
                    Assert.Equal(3, c)
                    Assert.Equal("b.flv", MOVIE(2).INPUT.FILE)
                End Sub)

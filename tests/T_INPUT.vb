@@ -8,7 +8,7 @@ Public Class T_INPUT
         UI.Run(Sub()
                    UI.FRESH()
                    Assert.Equal(DragDropEffects.All, UI.DROP_START({GOOD}))
-                   UI.WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_INPUT Is Nothing)
+                   UI.WAIT_SCAN()
                    Assert.Equal(1, c)
                    Assert.Equal("01", MOVIE(0).JOB.L_JN.Text)
                    Assert.Equal("one.mkv", MOVIE(0).JOB.B_INPUT.Text.Trim())
@@ -40,7 +40,7 @@ Public Class T_INPUT
                    UI.DROP_START({FIRST, SECOND})
                    Assert.True(UI.MAIN_FORM().B_STOP.Visible)
                    UI.PRESS(UI.MAIN_FORM().B_STOP)
-                   UI.WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_INPUT Is Nothing)
+                   UI.WAIT_SCAN()
                    Assert.Equal(0, c)
 
                    UI.DROP(NOT_VIDEO.Replace(".mkv", ".txt"))
@@ -50,9 +50,7 @@ Public Class T_INPUT
 
     <Fact>
     Public Sub AUDIO_AND_SUBTITLES_ARE_CHOSEN_BY_THE_PREFERRED_LANGUAGE()
-        Dim SRT As String = Path.Combine(UI.TEMP, "lang.srt")
-        Directory.CreateDirectory(UI.TEMP)
-        File.WriteAllText(SRT, "1" & vbLf & "00:00:00,000 --> 00:00:01,000" & vbLf & "HELLO" & vbLf)
+        Dim SRT As String = UI.SRT("lang.srt")
         Dim INPUT As String = UI.MEDIA("languages.mkv", UI.VIDEO & " -f lavfi -i sine=frequency=880:duration=2 -i """ & SRT & """ -map 0 -map 1 -map 2 -map 3 -c:v libx264 -c:a ac3 -c:s srt -metadata:s:a:0 language=eng -metadata:s:a:1 language=ger -metadata:s:s:0 language=eng")
         UI.Run(Sub()
                    UI.FRESH()

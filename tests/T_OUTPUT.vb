@@ -22,9 +22,7 @@ Public Class T_OUTPUT
 
     <Fact>
     Public Sub THE_FIRST_AND_THIRD_SUBTITLE_TRACKS_GET_THE_CODEC_THE_CONTAINER_NEEDS()
-        Dim SRT As String = Path.Combine(UI.TEMP, "sub.srt")
-        Directory.CreateDirectory(UI.TEMP)
-        File.WriteAllText(SRT, "1" & vbLf & "00:00:00,000 --> 00:00:01,000" & vbLf & "HELLO" & vbLf)
+        Dim SRT As String = UI.SRT("sub.srt")
         Dim INPUT As String = UI.MEDIA("subtitle-3.mkv", UI.VIDEO & " -i """ & SRT & """ -i """ & SRT & """ -i """ & SRT & """ -map 0 -map 1 -map 2 -map 3 -map 4 -c:v libx264 -c:a ac3 -c:s srt")
         UI.Run(Sub()
                    UI.FRESH()

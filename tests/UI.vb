@@ -133,6 +133,11 @@ Friend Module UI
     ''' <summary>Drops files on MAIN and waits for the scan to end.</summary>
     Public Sub DROP(ParamArray FILES As String())
         DROP_START(FILES)
+        WAIT_SCAN()
+    End Sub
+
+    ''' <summary>Waits for the scan of the loaded files to end.</summary>
+    Public Sub WAIT_SCAN()
         WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_INPUT Is Nothing)
     End Sub
 
@@ -191,6 +196,14 @@ Friend Module UI
 
     Public Function OUTPUT_OF(J As Integer) As String
         Return Path.Combine(MOVIE(J).OUTPUT.FOLDER, MOVIE(J).OUTPUT.FILE)
+    End Function
+
+    ''' <summary>Writes a one-line SubRip file for ffmpeg to mux in.</summary>
+    Public Function SRT(NAME As String) As String
+        Directory.CreateDirectory(TEMP)
+        Dim FILE As String = Path.Combine(TEMP, NAME)
+        IO.File.WriteAllText(FILE, "1" & vbLf & "00:00:00,000 --> 00:00:01,000" & vbLf & "HELLO" & vbLf)
+        Return FILE
     End Function
 
     Public Const VIDEO As String = "-f lavfi -i testsrc=size=320x240:rate=25:duration=2 -f lavfi -i sine=frequency=440:duration=2"
