@@ -40,7 +40,7 @@ Public Class T_OUTPUT
     End Sub
 
     <Fact>
-    Public Sub STOP_CANCELS_A_RUNNING_CONVERSION()
+    Public Sub STOP_CANCELS_A_RUNNING_CONVERSION_AND_A_FAILED_ONE_ENDS_IN_ERROR()
         Dim INPUT As String = UI.MEDIA("long.mkv", "-f lavfi -i testsrc=size=64x48:rate=5:duration=600 -f lavfi -i sine=duration=600 -c:v libx264 -c:a ac3")
         UI.Run(Sub()
                    UI.FRESH()
@@ -52,6 +52,13 @@ Public Class T_OUTPUT
                    UI.PRESS(UI.MAIN_FORM().B_STOP)
                    UI.WaitFor(Function() B4_STATE = APP.NORMAL AndAlso FF_OUTPUT Is Nothing)
                    Assert.Equal("CANCELLED!", MOVIE(0).JOB_ENCODE.L_JOB.Text)
+
+                   ' A conversion that ffmpeg fails, here on an input moved away after the scan.
+                   Dim GONE As String = UI.MEDIA("gone.mkv", UI.VIDEO & " -c:v libx264 -c:a ac3")
+                   UI.DROP(GONE)
+                   File.Delete(GONE)
+                   UI.START()
+                   Assert.Equal("ERROR!", MOVIE(0).JOB_ENCODE.L_JOB.Text)
                End Sub)
     End Sub
 

@@ -33,9 +33,9 @@ Module M_OUTPUT
     ' ▶ REGEX
     Private RX_FRAME As New Regex("frame=\s*\d+")
     ''' <summary>
-    ''' Matches only digits directly after "=", so "fps=29.5" gives 29.
+    ''' ffmpeg pads the value with spaces below 100, so "fps= 29" gives 29 and "fps=5.0" gives 5.
     ''' </summary>
-    Private RX_FPS As New Regex("fps=\d+")
+    Private RX_FPS As New Regex("fps=\s*\d+")
     ''' <summary>
     ''' Stops at whole seconds, so the fraction after the dot is ignored.
     ''' </summary>
@@ -169,7 +169,8 @@ Module M_OUTPUT
             ' ▶ CHECK FOR USER REQUEST TO STOP CONVERSION
             Do Until FF.HasExited
                 ' Polls every 50 ms. After Kill, the loop keeps going until HasExited turns True.
-                If FF_OUTPUT.CancellationPending Then
+                ' Killed once: a second Kill on a process that is still terminating throws.
+                If FF_OUTPUT.CancellationPending And Not e.Cancel Then
                     FF.Kill()
                     ' Removing the handler stops stderr lines that are still buffered from
                     ' updating progress after the kill.
@@ -183,6 +184,8 @@ Module M_OUTPUT
             ' HasExited can turn True before the last stderr lines are read; this waits for them,
             ' so none reaches FF_ERROR_DATA_RECEIVED after the worker is disposed.
             FF.WaitForExit()
+            ' A failed conversion ends as an error, not as COMPLETED.
+            If Not e.Cancel And FF.ExitCode <> 0 Then Throw New Exception("FFMPEG EXITED WITH CODE " + FF.ExitCode.ToString)
 
         End Using
 
@@ -689,14 +692,14 @@ Module M_OUTPUT
                     Dim MAP As String = " -map 0:" + MOVIE(J).SUBTITLE(S).STREAM.ToString
                     Select Case MOVIE(J).OUTPUT.CONTAINER
 
-                        ' ▶ MP4
+                        ' ▶ MKV (O_CONTAINER.MKV IS 0)
                         Case 0
                             Select Case MOVIE(J).SUBTITLE(S).CODEC_NAME_SHORT
                                 Case "mov_text" : Return MAP + " -c:s srt"
                                 Case Else : Return MAP + " -c:s copy"
                             End Select
 
-                        ' ▶ MKV
+                        ' ▶ MP4
                         Case Else
                             Select Case MOVIE(J).SUBTITLE(S).CODEC_NAME_SHORT
                                 Case "mov_text" : Return MAP + " -c:s copy"
@@ -731,7 +734,7 @@ Module M_OUTPUT
                     Dim MAP As String = " -map 0:" + MOVIE(J).SUBTITLE(S).STREAM.ToString
                     Select Case MOVIE(J).OUTPUT.CONTAINER
 
-                        ' ▶ MP4
+                        ' ▶ MKV (O_CONTAINER.MKV IS 0)
                         Case 0
                             Select Case MOVIE(J).SUBTITLE(S).CODEC_NAME_SHORT
                                 ' The ":N" specifier addresses the Nth subtitle stream of the output.
@@ -739,7 +742,7 @@ Module M_OUTPUT
                                 Case Else : MULTIPLE += MAP + " -c:s:" + N.ToString + " copy"
                             End Select
 
-                        ' ▶ MKV
+                        ' ▶ MP4
                         Case Else
                             Select Case MOVIE(J).SUBTITLE(S).CODEC_NAME_SHORT
                                 Case "mov_text" : MULTIPLE += MAP + " -c:s:" + N.ToString + " copy"

@@ -480,7 +480,7 @@ Module M_ROUTINES
 
                 T_SLIDER.Stop()
                 RemoveHandler T_SLIDER.Tick, AddressOf T_SLIDER_Tick
-                T_SLIDER.Dispose()
+                ' Stopped but kept: the next notice starts this same timer again.
 
         End Select
 

@@ -124,7 +124,7 @@ Public Class UC_TRACK_A
         CC_LIST(i).TextAlign = ContentAlignment.MiddleCenter
         CC_LIST(i).Width = BUTTON.Width
         CC_LIST(i).Height = BUTTON.Height
-        CC_LIST(i).Left = BUTTON.Left
+        CC_LIST(i).Left = Me.Left + BUTTON.Left
         ' Converts to F_TRACKS coordinates, taking this row as a direct child; a row at Top 100
         ' with 25-pixel buttons puts item 2 at 150.
         CC_LIST(i).Top = Me.Top + BUTTON.Top + BUTTON.Height * i
