@@ -155,9 +155,10 @@ Module FF_1_INPUT
             '
             'CHECK IF WE HAD AN ERROR
             If Check_Worker(e) Then
-                ' On a worker failure Input_Next is not called, so in folder mode the remaining
-                ' files are not probed and stay in InputFileList.
+                ' In folder mode the failed file is skipped as a rejected one is, and Input_Next
+                ' probes the rest and enables the jobs at the end.
                 If FF_INPUT IsNot Nothing Then FF_INPUT.Dispose()  'REMOVE ITEMS FROM MEMORY WHILE BACKGROUND WORKERS IS NOTHING AND CANNOT BE DISPOSED
+                If BOX4_MODE = B4_MODE.FOLDER Then Input_Next() : Exit Sub
                 BOX4_MODE = B4_MODE.NONE
                 Exit Sub
             End If
@@ -337,7 +338,7 @@ Module FF_1_INPUT
         'CONTENT HAS AT LEAST 1 VALID VIDEO
         Dim HAS_AT_LEAST_ONE_VALID_VIDEO As Integer = 0
         For Each ST As Stream In FF.streams
-            If String.Equals(ST.codec_type.ToLower(), "video") AndAlso ValidVideo.Contains(ST.codec_name.ToLower()) Then HAS_AT_LEAST_ONE_VALID_VIDEO += 1
+            If String.Equals(ST.codec_type.ToLower(), "video") AndAlso ValidVideo.Contains(LCase(ST.codec_name)) Then HAS_AT_LEAST_ONE_VALID_VIDEO += 1
         Next
         '
         If HAS_AT_LEAST_ONE_VALID_VIDEO = 0 Then
@@ -457,7 +458,7 @@ Module FF_1_INPUT
                 Case "video"
                     ' Each valid video stream overwrites TrackVideo, so the last valid one in
                     ' stream order is the one kept.
-                    If Not ValidVideo.Contains(FF.streams(i).codec_name.ToLower()) Then Continue For
+                    If Not ValidVideo.Contains(LCase(FF.streams(i).codec_name)) Then Continue For
                     'JOB->INPUT->TRACKS->VIDEO
                     With JOB(J).TrackVideo
                         ''JOB->INPUT->TRACKS->VIDEO->TURN IT ON
@@ -500,7 +501,7 @@ Module FF_1_INPUT
                     ' The cap of 16 matches the A01 to A16 buttons, which Input_Display_Audio
                     ' picks by list position. Tag is taken from the count before Add, so it equals
                     ' that position; a 17th track would index past the button array.
-                    If Not ValidAudio.Contains(FF.streams(i).codec_name.ToLower()) Then Continue For
+                    If Not ValidAudio.Contains(LCase(FF.streams(i).codec_name)) Then Continue For
                     'JOB->INPUT->TRACKS->AUDIO
                     '
                     'NEW ITEM
@@ -562,7 +563,7 @@ Module FF_1_INPUT
                     ' Same cap as for audio, matching the S01 to S16 buttons, which are picked by
                     ' list position.
                     If JOB(J).TrackSubtitle.Count >= 16 Then Continue For
-                    If Not ValidSubtitle.Contains(FF.streams(i).codec_name.ToLower()) Then Continue For
+                    If Not ValidSubtitle.Contains(LCase(FF.streams(i).codec_name)) Then Continue For
                     'JOB->INPUT->TRACKS->SUBTITLE
                     '
                     'NEW ITEM
@@ -621,7 +622,7 @@ Module FF_1_INPUT
                     '
                 Case "attachment"
                     ' Attachments are only filtered by ValidAttachment and have no count cap.
-                    If Not ValidAttachment.Contains(FF.streams(i).codec_name.ToLower()) Then Continue For
+                    If Not ValidAttachment.Contains(LCase(FF.streams(i).codec_name)) Then Continue For
                     'JOB->INPUT->TRACKS->ATTACHMENTS
                     'CREATE NEW ITEM
                     Dim _ATTACHMENT_ITEM = New _Job._Attachment

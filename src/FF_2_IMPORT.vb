@@ -148,11 +148,12 @@ Module FF_2_IMPORT
             If Not String.IsNullOrWhiteSpace(FF.streams(0).codec_long_name) Then .Input.CodecLong = FF.streams(0).codec_long_name
             .Input.CodecDisplay = .Input.Codec
         End With
-        JOB(ID).TrackSubtitle.Add(Temp)
         Dim B() As Button = New Button() {JOB(ID).S01, JOB(ID).S02, JOB(ID).S03, JOB(ID).S04, JOB(ID).S05, JOB(ID).S06, JOB(ID).S07, JOB(ID).S08, JOB(ID).S09, JOB(ID).S10, JOB(ID).S11, JOB(ID).S12, JOB(ID).S13, JOB(ID).S14, JOB(ID).S15, JOB(ID).S16}
-        ' After Add, Count - 1 is the new track's index, so the first import lights S01. Only 16
-        ' slots exist, and a 17th track throws here, which the caller's Catch reports.
-        B(JOB(ID).TrackSubtitle.Count - 1).Foreground = System.Windows.Media.Brushes.Lime
+        ' Before Add, Count is the new track's index, so the first import lights S01. Only 16
+        ' slots exist: a 17th track throws here, before it is added, and the caller's Catch
+        ' reports it.
+        B(JOB(ID).TrackSubtitle.Count).Foreground = System.Windows.Media.Brushes.Lime
+        JOB(ID).TrackSubtitle.Add(Temp)
     End Sub
 
 End Module

@@ -117,13 +117,18 @@ Module FF_3_OUTPUT
                 ' Cancellation is checked every 250 ms, so Stop takes up to that long to kill
                 ' ffmpeg.
                 System.Threading.Thread.Sleep(250)
-                If FF_OUTPUT.IsBusy And FF_OUTPUT.CancellationPending Then
+                If FF_OUTPUT.IsBusy And FF_OUTPUT.CancellationPending And Not e.Cancel Then
                     ' The kill ends the loop on its next check. e.Cancel makes RunWorkerCompleted
-                    ' see Cancelled and reset the queue instead of moving to the next job.
+                    ' see Cancelled and reset the queue instead of moving to the next job, and
+                    ' keeps a second Kill off a process that is still terminating, which throws.
                     If Not FF.HasExited Then FF.Kill()
                     e.Cancel = True
                 End If
             Loop
+            ' Waits for ffmpeg's last stderr lines, so none reaches ReportProgress after DoWork.
+            FF.WaitForExit()
+            ' A conversion that ffmpeg failed ends as an error, not as a finished job.
+            If Not e.Cancel And FF.ExitCode <> 0 Then Throw New Exception($"ffmpeg exited with code {FF.ExitCode}.")
 
             '...removes the eventhandler.
             RemoveHandler FF.ErrorDataReceived, AddressOf FF_ErrorDataRecieved
@@ -584,7 +589,9 @@ Module FF_3_OUTPUT
         '...metadata title.
         If Not String.Equals(JOB(OutputID).InputFormat.Title, JOB(OutputID).InputFormat.TitleOriginal) Then
             '...add metadata title information...
-            MTD += String.Format(" -metadata title=""{0}""", JOB(OutputID).InputFormat.Title)
+            ' Quotes are escaped, and the backslashes before them and at the end doubled, so the
+            ' title stays one argument.
+            MTD += String.Format(" -metadata title=""{0}""", Regex.Replace(Regex.Replace(JOB(OutputID).InputFormat.Title, "(\\*)""", "$1$1\"""), "(\\+)$", "$1$1"))
         End If
 
         '...for mp4/m4v... remove chapters.
@@ -607,6 +614,8 @@ Module FF_3_OUTPUT
     Private Async Sub DelayAsync()
         '...we must wait for the process to start before we can change gui items!
         Await Task.Delay(1000)
+        ' A queue that has already ended has put START back; it stays.
+        If BOX4_MODE <> B4_MODE.FFMPEG Then Exit Sub
         ' The continuation after Await resumes on the UI thread, so the controls can be changed
         ' here directly.
         CType(Application.Current.MainWindow, MainWindow).BUTTON_START_IMAGE.Source = New BitmapImage(New Uri("/BOX4;component/Resources/main_stop.png", UriKind.RelativeOrAbsolute))

@@ -114,12 +114,17 @@ Module FF_OUTPUT
             ' Polls until ffmpeg exits. Cancellation kills the process, which ends the loop, and
             ' e.Cancel makes RunWorkerCompleted see Cancelled.
             While Not FF_MPEG_Process.HasExited
-                If FF_MPEG.CancellationPending Then
+                ' Killed once: a second Kill on a process that is still terminating throws.
+                If FF_MPEG.CancellationPending And Not e.Cancel Then
                     FF_MPEG_Process.Kill()
                     RemoveHandler FF_MPEG_Process.ErrorDataReceived, AddressOf FF_ErrorDataRecieved
                     e.Cancel = True
                 End If
             End While
+            ' Waits for ffmpeg's last stderr lines, so none reaches ReportProgress after DoWork.
+            FF_MPEG_Process.WaitForExit()
+            ' A conversion that ffmpeg failed ends as an error.
+            If Not e.Cancel And FF_MPEG_Process.ExitCode <> 0 Then Throw New Exception($"ffmpeg exited with code {FF_MPEG_Process.ExitCode}.")
         End Using
     End Sub
 
@@ -166,8 +171,8 @@ Module FF_OUTPUT
                                     ElseIf (Output_Display_PROGRESS > 100) Then
                                         Output_Display_PROGRESS = 100
                                     End If
-                                    ' Stderr lines can still arrive after the worker has been
-                                    ' disposed and set to Nothing.
+                                    ' The field is checked, as it is set to Nothing between
+                                    ' jobs.
                                     If FF_MPEG IsNot Nothing Then
                                         FF_MPEG.ReportProgress(Output_Display_PROGRESS)
                                     End If

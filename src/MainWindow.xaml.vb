@@ -244,6 +244,8 @@ Public Class MainWindow
 
             Dim droppedItems As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             For Each item In droppedItems
+                ' The cap holds over all dropped items, folders included.
+                If InputFileList.Count > 98 Then Exit For
 
                 Select Case Directory.Exists(item)
 
@@ -255,8 +257,8 @@ Public Class MainWindow
                                 Dim ext As String = Path.GetExtension(file).ToLower
                                 If ext = ".mkv" OrElse ext = ".mp4" OrElse ext = ".mov" OrElse ext = ".mxf" OrElse ext = ".flv" OrElse ext = ".webm" Then
                                     InputFileList.Add(file)
-                                    ' This Exit For leaves only the file loop, so the remaining
-                                    ' dropped items are still processed.
+                                    ' This Exit For leaves only the file loop; the check at the
+                                    ' top of the item loop then stops the remaining items.
                                     If InputFileList.Count > 98 Then Exit For
                                 End If
                             Next

@@ -121,10 +121,11 @@ Partial Public Class _Filters
     Private Sub FiltersUpdate()
         Select Case FilterSelection
             Case _Selection._F
-                ' If parsing fails, TryParse writes 0 into the setting and the clamp below raises
-                ' it to the minimum. The window is hidden, but the save and close below still run.
+                ' If parsing fails, TryParse writes 0 into the setting, so the saved value is put
+                ' back. The window is hidden, but the save and close below still run.
                 If Not Integer.TryParse(NORM_VALUE.Text, UCS.Settings_DAN_F) Then
                     Me.Hide()
+                    UCS.Settings_DAN_F = My.Settings.DAN_F
                 End If
                 UCS.Settings_DAN_F = CheckLimitsInteger(UCS.Settings_DAN_F, 10, 8000)
                 UCS.DAN_F_VALUE.Text = $"{UCS.Settings_DAN_F}"
@@ -132,6 +133,7 @@ Partial Public Class _Filters
             Case _Selection._G
                 If Not Integer.TryParse(NORM_VALUE.Text, UCS.Settings_DAN_G) Then
                     Me.Hide()
+                    UCS.Settings_DAN_G = My.Settings.DAN_G
                 End If
                 ' G is forced odd before clamping: 10 becomes 9, 302 becomes 301, and 2 becomes 1
                 ' and then 3. Both limits are odd, so the stored value is always odd.
@@ -144,6 +146,7 @@ Partial Public Class _Filters
             Case _Selection._P
                 If Not Double.TryParse(NORM_VALUE.Text, UCS.Settings_DAN_P) Then
                     Me.Hide()
+                    UCS.Settings_DAN_P = My.Settings.DAN_P
                 End If
                 UCS.Settings_DAN_P = CheckLimitsDouble(UCS.Settings_DAN_P, 0.1, 1.0)
                 UCS.DAN_P_VALUE.Text = $"{UCS.Settings_DAN_P:0.00}"
@@ -151,6 +154,7 @@ Partial Public Class _Filters
             Case _Selection._M
                 If Not Double.TryParse(NORM_VALUE.Text, UCS.Settings_DAN_M) Then
                     Me.Hide()
+                    UCS.Settings_DAN_M = My.Settings.DAN_M
                 End If
                 UCS.Settings_DAN_M = CheckLimitsDouble(UCS.Settings_DAN_M, 1, 100.0)
                 UCS.DAN_M_VALUE.Text = $"{UCS.Settings_DAN_M:0.0}"
@@ -158,6 +162,7 @@ Partial Public Class _Filters
             Case _Selection._R
                 If Not Double.TryParse(NORM_VALUE.Text, UCS.Settings_DAN_R) Then
                     Me.Hide()
+                    UCS.Settings_DAN_R = My.Settings.DAN_R
                 End If
                 UCS.Settings_DAN_R = CheckLimitsDouble(UCS.Settings_DAN_R, 0.0, 1.0)
                 UCS.DAN_R_VALUE.Text = $"{UCS.Settings_DAN_R:0.0}"
@@ -165,6 +170,7 @@ Partial Public Class _Filters
             Case _Selection._S
                 If Not Double.TryParse(NORM_VALUE.Text, UCS.Settings_DAN_S) Then
                     Me.Hide()
+                    UCS.Settings_DAN_S = My.Settings.DAN_S
                 End If
                 UCS.Settings_DAN_S = CheckLimitsDouble(UCS.Settings_DAN_S, 0.0, 30.0)
                 UCS.DAN_S_VALUE.Text = $"{UCS.Settings_DAN_S:0.0}"
@@ -172,6 +178,7 @@ Partial Public Class _Filters
             Case _Selection._I
                 If Not Double.TryParse(NORM_VALUE.Text, UCS.Settings_NORM_I) Then
                     Me.Hide()
+                    UCS.Settings_NORM_I = My.Settings.NORM_I
                 End If
                 UCS.Settings_NORM_I = CheckLimitsDouble(UCS.Settings_NORM_I, -70.0, -5.0)
                 UCS.NORM_I_VALUE.Text = $"{UCS.Settings_NORM_I:0.0}"
@@ -179,6 +186,7 @@ Partial Public Class _Filters
             Case _Selection._LRA
                 If Not Double.TryParse(NORM_VALUE.Text, UCS.Settings_NORM_LRA) Then
                     Me.Hide()
+                    UCS.Settings_NORM_LRA = My.Settings.NORM_LRA
                 End If
                 UCS.Settings_NORM_LRA = CheckLimitsDouble(UCS.Settings_NORM_LRA, 1, 20.0)
                 UCS.NORM_LRA_VALUE.Text = $"{UCS.Settings_NORM_LRA:0.0}"
@@ -186,6 +194,7 @@ Partial Public Class _Filters
             Case _Selection._TP
                 If Not Double.TryParse(NORM_VALUE.Text, UCS.Settings_NORM_TP) Then
                     Me.Hide()
+                    UCS.Settings_NORM_TP = My.Settings.NORM_TP
                 End If
                 UCS.Settings_NORM_TP = CheckLimitsDouble(UCS.Settings_NORM_TP, -9.0, 0.0)
                 UCS.NORM_TP_VALUE.Text = $"{UCS.Settings_NORM_TP:0.0}"

@@ -539,6 +539,20 @@ Public Class UC_SETTINGS
         Settings_NORM_LRA = CheckLimitsDouble(My.Settings.NORM_LRA, 1, 20, 7)
         Settings_NORM_TP = CheckLimitsDouble(My.Settings.NORM_TP, -9, 0, -2)
 
+        ' Write the checked values back so that My.Settings matches what the panel uses.
+        My.Settings.DAN_F = Settings_DAN_F
+        My.Settings.DAN_G = Settings_DAN_G
+        My.Settings.DAN_P = Settings_DAN_P
+        My.Settings.DAN_M = Settings_DAN_M
+        My.Settings.DAN_R = Settings_DAN_R
+        My.Settings.DAN_N = Settings_DAN_N
+        My.Settings.DAN_C = Settings_DAN_C
+        My.Settings.DAN_B = Settings_DAN_B
+        My.Settings.DAN_S = Settings_DAN_S
+        My.Settings.NORM_I = Settings_NORM_I
+        My.Settings.NORM_LRA = Settings_NORM_LRA
+        My.Settings.NORM_TP = Settings_NORM_TP
+
         ' The displayed precision differs by field: DAN_P 0.9 shows as "0.90", and DAN_M 10 shows
         ' as "10.0".
         DAN_F_VALUE.Text = String.Format("{0}", Settings_DAN_F)

@@ -89,9 +89,13 @@ Namespace My
                         s_WindowBeingCreated = New Global.System.Collections.Hashtable
                     End If
                     ' The type is recorded before New T() so that a re-entrant call from the
-                    ' constructor finds it.
+                    ' constructor finds it, and removed after, so a later access can build anew.
                     s_WindowBeingCreated.Add(GetType(T), Nothing)
-                    Return New T()
+                    Try
+                        Return New T()
+                    Finally
+                        s_WindowBeingCreated.Remove(GetType(T))
+                    End Try
                 Else
                     Return instance
                 End If
