@@ -42,7 +42,7 @@ Public Class T_DIALOGS
 
                    ANSWER(M.B_FILE, Path.Combine(FOLDER, "b.flv"))
                    UI.WAIT_SCAN()
-                   Assert.Equal(3, c)
+                   Assert.Equal(3, FILE_INDEX)
                    Assert.Equal("b.flv", MOVIE(2).INPUT.FILE)
                End Sub)
     End Sub

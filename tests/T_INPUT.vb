@@ -9,7 +9,7 @@ Public Class T_INPUT
                    UI.FRESH()
                    Assert.Equal(DragDropEffects.All, UI.DROP_START({GOOD}))
                    UI.WAIT_SCAN()
-                   Assert.Equal(1, c)
+                   Assert.Equal(1, FILE_INDEX)
                    Assert.Equal("01", MOVIE(0).JOB.L_JN.Text)
                    Assert.Equal("one.mkv", MOVIE(0).JOB.B_INPUT.Text.Trim())
                    Assert.Equal("MKV", MOVIE(0).JOB.B_PROFILE.Text)
@@ -17,7 +17,7 @@ Public Class T_INPUT
                    Assert.Equal(50, MOVIE(0).INPUT.FF_FORMAT.TOTAL_FRAMES)
 
                    UI.DROP(BAD)
-                   Assert.Equal(1, c)
+                   Assert.Equal(1, FILE_INDEX)
                    Assert.Equal("THE  INPUT  FILE  IS  NOT  COMPATIBLE  WITH  BOX4!", UI.MAIN_FORM().B_NOT_SUPPORTED.Text)
                End Sub)
     End Sub
@@ -31,7 +31,7 @@ Public Class T_INPUT
         UI.Run(Sub()
                    UI.FRESH()
                    UI.DROP(FIRST, NOT_VIDEO, UI.TEMP, Path.Combine(UI.TEMP, "sub.txt"), SECOND)
-                   Assert.Equal(2, c)
+                   Assert.Equal(2, FILE_INDEX)
                    Assert.Equal("many-2.mkv", MOVIE(1).INPUT.FILE)
                    Assert.Equal("02", MOVIE(1).JOB.L_JN.Text)
                    Assert.Equal(78, MOVIE(1).JOB.Top - MOVIE(0).JOB.Top)
@@ -41,7 +41,7 @@ Public Class T_INPUT
                    Assert.True(UI.MAIN_FORM().B_STOP.Visible)
                    UI.PRESS(UI.MAIN_FORM().B_STOP)
                    UI.WAIT_SCAN()
-                   Assert.Equal(0, c)
+                   Assert.Equal(0, FILE_INDEX)
 
                    UI.DROP(NOT_VIDEO.Replace(".mkv", ".txt"))
                    Assert.Equal("NO  COMPATIBLE  FILES  FOUND!", UI.MAIN_FORM().B_NOT_SUPPORTED.Text)

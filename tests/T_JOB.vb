@@ -8,7 +8,7 @@ Public Class T_JOB
                    UI.FRESH()
                    B4.AUDIO_DEFAULT = SELECTION.ALL
                    UI.DROP(INPUT)
-                   Assert.Equal(1, c)
+                   Assert.Equal(1, FILE_INDEX)
                    Assert.True(MOVIE(0).AUDIO(1).ENABLED)
 
                    UI.IN_TRACKS(Sub() UI.CLICK(TRACK.AUDIO(1).B_TRACK))
@@ -28,7 +28,7 @@ Public Class T_JOB
         UI.Run(Sub()
                    UI.FRESH()
                    UI.DROP(FIRST, SECOND)
-                   Assert.Equal(2, c)
+                   Assert.Equal(2, FILE_INDEX)
                    UI.CLICK(MOVIE(0).JOB.L_JN)
                    Assert.False(MOVIE(0).ENABLED)
                    Assert.Equal(Color.FromArgb(38, 39, 40).ToArgb(), MOVIE(0).JOB.P_ENABLED.BackColor.ToArgb())
@@ -37,7 +37,7 @@ Public Class T_JOB
                    Assert.True(File.Exists(UI.OUTPUT_OF(1)))
 
                    UI.DROP(FIRST)
-                   Assert.Equal(1, c)
+                   Assert.Equal(1, FILE_INDEX)
                    UI.CLICK(MOVIE(0).JOB.P_JN)
                    UI.PRESS(UI.MAIN_FORM().B_START)
                    Assert.Equal(APP.NORMAL, B4_STATE)

@@ -154,7 +154,7 @@ Friend Module UI
     ''' <summary>Empties the job list on the next load, as after a finished run.</summary>
     Public Sub FRESH()
         MAIN_FORM()
-        INPUT_JOB_LIST_COUNT = c
+        INPUT_JOB_LIST_COUNT = FILE_INDEX
     End Sub
 
     ''' <summary>Presses START and waits for the queue to end.</summary>

@@ -17,10 +17,10 @@ Public Class MAIN
         Me.Opacity = 0
 
         ' - INPUT VARIABLES
-        c = 0
-        ' With c = 0 this leaves one slot, MOVIE(0), which the input routines fill before anything
-        ' is loaded.
-        ReDim MOVIE(c)
+        FILE_INDEX = 0
+        ' With FILE_INDEX = 0 this leaves one slot, MOVIE(0), which the input routines fill before
+        ' anything is loaded.
+        ReDim MOVIE(FILE_INDEX)
         INPUT_JOB_LIST_COUNT = 0
         INPUT_DIALOG_INDEX = 0
 
@@ -330,8 +330,8 @@ Public Class MAIN
     ' - INPUT BUTTONS, DRAG AND DROP HANDLERS
     Private Sub INPUT_LOAD_FOLDER()
 
-        ' The order matters. Clearing may reset c, INPUT_MAX tests that c, and INPUT_IO_PATHS
-        ' writes into MOVIE(c), which the clear may just have recreated.
+        ' The order matters. Clearing may reset FILE_INDEX, INPUT_MAX tests that FILE_INDEX, and
+        ' INPUT_IO_PATHS writes into MOVIE(FILE_INDEX), which the clear may just have recreated.
         Try
             ' - INPUT FOLDER LOAD ROUTINE
 
@@ -344,16 +344,16 @@ Public Class MAIN
             ' - SET UP IO PATHS
             INPUT_IO_PATHS()
 
-            Using SFD As New FolderBrowserDialog
+            Using FBD As New FolderBrowserDialog
 
-                SFD.Description = "PLEASE SELECT YOUR INPUT VIDEO FOLDER"
-                SFD.RootFolder = Environment.SpecialFolder.Desktop
-                SFD.ShowNewFolderButton = False
+                FBD.Description = "PLEASE SELECT YOUR INPUT VIDEO FOLDER"
+                FBD.RootFolder = Environment.SpecialFolder.Desktop
+                FBD.ShowNewFolderButton = False
 
-                MOVIE(c).INPUT.FOLDER = My.Settings.FOLDER_INPUT
-                SFD.SelectedPath = MOVIE(c).INPUT.FOLDER
+                MOVIE(FILE_INDEX).INPUT.FOLDER = My.Settings.FOLDER_INPUT
+                FBD.SelectedPath = MOVIE(FILE_INDEX).INPUT.FOLDER
 
-                If SFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                If FBD.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
                     ' The short pause and DoEvents let the form repaint the area the dialog
                     ' covered before the scan begins.
@@ -366,7 +366,7 @@ Public Class MAIN
                     ' three matches leave indices 0 to 2 and INPUT_FILE_LIST_INDEX = 3.
                     ReDim INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX)
 
-                    Dim DI As New System.IO.DirectoryInfo(SFD.SelectedPath)
+                    Dim DI As New System.IO.DirectoryInfo(FBD.SelectedPath)
                     ' GetFiles reads only the top level of the folder, so subfolders are not
                     ' scanned.
                     Dim FI_arr As System.IO.FileInfo() = DI.GetFiles()
@@ -392,9 +392,9 @@ Public Class MAIN
                         ' The count is reset so that index 0, the first match, supplies the folder
                         ' and file name stored for this input.
                         INPUT_FILE_LIST_INDEX = 0
-                        MOVIE(c).INPUT.FOLDER = System.IO.Path.GetDirectoryName(INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX))
-                        MOVIE(c).INPUT.FILE = System.IO.Path.GetFileName(INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX))
-                        My.Settings.FOLDER_INPUT = MOVIE(c).INPUT.FOLDER
+                        MOVIE(FILE_INDEX).INPUT.FOLDER = System.IO.Path.GetDirectoryName(INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX))
+                        MOVIE(FILE_INDEX).INPUT.FILE = System.IO.Path.GetFileName(INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX))
+                        My.Settings.FOLDER_INPUT = MOVIE(FILE_INDEX).INPUT.FOLDER
                         My.Settings.Save()
                     End If
 
@@ -406,7 +406,7 @@ Public Class MAIN
             End Using
 
             ' - SET GLOBAL PROFILE
-            MOVIE(c).OUTPUT.PROFILE = PROFILE_GLOBAL
+            MOVIE(FILE_INDEX).OUTPUT.PROFILE = PROFILE_GLOBAL
 
             ' - INPUT FOLDER READY FOR SCAN
             FF_LOG.Clear()
@@ -447,7 +447,7 @@ Public Class MAIN
                 ' the same filter.
                 OFD.FilterIndex = INPUT_DIALOG_INDEX
                 OFD.FileName = String.Empty
-                OFD.InitialDirectory = MOVIE(c).INPUT.FOLDER
+                OFD.InitialDirectory = MOVIE(FILE_INDEX).INPUT.FOLDER
 
                 If OFD.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
@@ -457,9 +457,9 @@ Public Class MAIN
                     Threading.Thread.Sleep(50)
                     Application.DoEvents()
 
-                    MOVIE(c).INPUT.FOLDER = System.IO.Path.GetDirectoryName(OFD.FileName)
-                    MOVIE(c).INPUT.FILE = System.IO.Path.GetFileName(OFD.FileName)
-                    My.Settings.FOLDER_INPUT = MOVIE(c).INPUT.FOLDER
+                    MOVIE(FILE_INDEX).INPUT.FOLDER = System.IO.Path.GetDirectoryName(OFD.FileName)
+                    MOVIE(FILE_INDEX).INPUT.FILE = System.IO.Path.GetFileName(OFD.FileName)
+                    My.Settings.FOLDER_INPUT = MOVIE(FILE_INDEX).INPUT.FOLDER
                     My.Settings.Save()
 
                 Else
@@ -471,7 +471,7 @@ Public Class MAIN
             End Using
 
             ' - SET GLOBAL PROFILE
-            MOVIE(c).OUTPUT.PROFILE = PROFILE_GLOBAL
+            MOVIE(FILE_INDEX).OUTPUT.PROFILE = PROFILE_GLOBAL
 
             ' - INPUT FILE READY FOR SCAN
             FF_LOG.Clear()
@@ -564,12 +564,12 @@ Public Class MAIN
                         INPUT_FILE_LIST_INDEX = 0
                         ' Unlike the two dialogs, a drop does not write FOLDER_INPUT to the
                         ' settings.
-                        MOVIE(c).INPUT.FOLDER = System.IO.Path.GetDirectoryName(INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX))
-                        MOVIE(c).INPUT.FILE = System.IO.Path.GetFileName(INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX))
+                        MOVIE(FILE_INDEX).INPUT.FOLDER = System.IO.Path.GetDirectoryName(INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX))
+                        MOVIE(FILE_INDEX).INPUT.FILE = System.IO.Path.GetFileName(INPUT_FILE_LIST(INPUT_FILE_LIST_INDEX))
                     End If
 
                     ' - SET GLOBAL PROFILE
-                    MOVIE(c).OUTPUT.PROFILE = PROFILE_GLOBAL
+                    MOVIE(FILE_INDEX).OUTPUT.PROFILE = PROFILE_GLOBAL
 
                     ' - INPUT FILE READY FOR SCAN
                     FF_LOG.Clear()
@@ -590,7 +590,8 @@ Public Class MAIN
 
     ''' <summary>
     ''' This clears only when jobs exist. It disposes the three job objects for entries 0 to
-    ''' INPUT_JOB_LIST_COUNT - 1, then shrinks MOVIE back to the single slot 0 and resets c.
+    ''' INPUT_JOB_LIST_COUNT - 1, then shrinks MOVIE back to the single slot 0 and resets
+    ''' FILE_INDEX.
     ''' </summary>
     Private Sub INPUT_CLEAR_CHECK()
 
@@ -606,8 +607,8 @@ Public Class MAIN
                 End If
             Next
 
-            c = 0
-            ReDim MOVIE(c)
+            FILE_INDEX = 0
+            ReDim MOVIE(FILE_INDEX)
             INPUT_JOB_LIST_COUNT = 0
 
         End If
@@ -615,14 +616,14 @@ Public Class MAIN
     End Sub
 
     ''' <summary>
-    ''' Input is allowed while c is below 99. For example, c = 98 passes and c = 99 is blocked with
-    ''' a message and a sound.
+    ''' Input is allowed while FILE_INDEX is below INPUT_FILE_LIMIT (99). For example, FILE_INDEX =
+    ''' 98 passes and FILE_INDEX = 99 is blocked with a message and a sound.
     ''' </summary>
     Private Function INPUT_MAX() As Boolean
 
         ' - CHECK INPUT LIMIT
 
-        If c < 99 Then
+        If FILE_INDEX < INPUT_FILE_LIMIT Then
             Return False
         Else
             T_SLIDER_START("MAXIMUM  FILES  REACHED" & Environment.NewLine & "DURING  A  SINGLE  OPERATION")
@@ -641,15 +642,15 @@ Public Class MAIN
         ' - SET UP IO PATHS
 
         ' - SET IO FOLDERS
-        MOVIE(c).INPUT.FOLDER = My.Settings.FOLDER_INPUT
-        MOVIE(c).OUTPUT.FOLDER = My.Settings.FOLDER_OUTPUT
-        If String.IsNullOrWhiteSpace(MOVIE(c).INPUT.FOLDER) Then MOVIE(c).INPUT.FOLDER = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
-        If Not IO.Directory.Exists(MOVIE(c).INPUT.FOLDER) Then MOVIE(c).INPUT.FOLDER = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
-        If String.IsNullOrWhiteSpace(MOVIE(c).OUTPUT.FOLDER) Then MOVIE(c).OUTPUT.FOLDER = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
-        If Not IO.Directory.Exists(MOVIE(c).OUTPUT.FOLDER) Then MOVIE(c).OUTPUT.FOLDER = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
+        MOVIE(FILE_INDEX).INPUT.FOLDER = My.Settings.FOLDER_INPUT
+        MOVIE(FILE_INDEX).OUTPUT.FOLDER = My.Settings.FOLDER_OUTPUT
+        If String.IsNullOrWhiteSpace(MOVIE(FILE_INDEX).INPUT.FOLDER) Then MOVIE(FILE_INDEX).INPUT.FOLDER = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
+        If Not IO.Directory.Exists(MOVIE(FILE_INDEX).INPUT.FOLDER) Then MOVIE(FILE_INDEX).INPUT.FOLDER = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
+        If String.IsNullOrWhiteSpace(MOVIE(FILE_INDEX).OUTPUT.FOLDER) Then MOVIE(FILE_INDEX).OUTPUT.FOLDER = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
+        If Not IO.Directory.Exists(MOVIE(FILE_INDEX).OUTPUT.FOLDER) Then MOVIE(FILE_INDEX).OUTPUT.FOLDER = Environment.GetFolderPath(System.Environment.SpecialFolder.MyVideos)
 
-        My.Settings.FOLDER_INPUT = MOVIE(c).INPUT.FOLDER
-        My.Settings.FOLDER_OUTPUT = MOVIE(c).OUTPUT.FOLDER
+        My.Settings.FOLDER_INPUT = MOVIE(FILE_INDEX).INPUT.FOLDER
+        My.Settings.FOLDER_OUTPUT = MOVIE(FILE_INDEX).OUTPUT.FOLDER
         My.Settings.Save()
 
     End Sub
@@ -680,7 +681,7 @@ Public Class MAIN
             T_SLIDER_START("YOU  NEED  TO  LOAD  A  NEW  FILE")
             My.Computer.Audio.Play(My.Resources.notify_dialog, AudioPlayMode.Background)
         Else
-            If c = 0 Then
+            If FILE_INDEX = 0 Then
                 T_SLIDER_START("YOU  NEED  TO  LOAD  A  NEW  FILE")
                 My.Computer.Audio.Play(My.Resources.notify_dialog, AudioPlayMode.Background)
             Else
@@ -705,7 +706,7 @@ Public Class MAIN
 
         ' - CHECK JOB ENABLED
 
-        For i As Integer = 0 To c - 1
+        For i As Integer = 0 To FILE_INDEX - 1
             If MOVIE(i).ENABLED Then
                 Return True
             End If

@@ -54,7 +54,7 @@ Module M_OUTPUT
     Public Sub OUTPUT_ENCODE()
 
         ' ▶ STOP THE APP
-        For I = 0 To c - 1
+        For I = 0 To FILE_INDEX - 1
             ' Every job panel is disabled. SETUP_UC_ENCODE enables only the current one again.
             MOVIE(I).JOB.Enabled = False
         Next
@@ -62,7 +62,7 @@ Module M_OUTPUT
         ' ▶ FIND FIRST MOVIE THAT IS ENABLED
         J = 0
         ' With no enabled job, J stays 0.
-        For I = 0 To c - 1
+        For I = 0 To FILE_INDEX - 1
             If MOVIE(I).ENABLED = True Then
                 J = I
                 Exit For
@@ -121,7 +121,7 @@ Module M_OUTPUT
         MOVIE(J).JOB_ENCODE.B_OUTPUT.Text = "          " + MOVIE(J).OUTPUT.FILE
         MOVIE(J).JOB_ENCODE.L_OUTPUT.Text = MOVIE(J).OUTPUT.FOLDER
         ' "0#" pads to two digits, so J = 2 shows "03".
-        MOVIE(J).JOB_ENCODE.L_JOB.Text = (J + 1).ToString("0#") + " -  " + c.ToString("0#")
+        MOVIE(J).JOB_ENCODE.L_JOB.Text = (J + 1).ToString("0#") + " -  " + FILE_INDEX.ToString("0#")
         ' Cleared for each job so the moov-atom state of the previous job does not carry over.
         PROGRESS.MP4_FAST_START = False
         MOVIE(J).JOB_ENCODE.L_JOB.SendToBack()
@@ -223,8 +223,7 @@ Module M_OUTPUT
         End If
 
         ' ▶ CALCULATE PERCENTAGE OUTPUT TO UC_PROGRESS : BACKGROUND WORKER IS REPORTING
-        '   NOTE : "INVARIANT CULTURE" = CONVERT NUMBERS TO INTERNATIONAL FORMAT
-        PROGRESS.PERCENTAGE = Convert.ToDouble(TimeSpan.Parse(RX.Value.Replace("time=", String.Empty).Trim()).TotalSeconds / MOVIE(J).INPUT.FF_FORMAT.DURATION * 100, CultureInfo.InvariantCulture)
+        PROGRESS.PERCENTAGE = TimeSpan.Parse(RX.Value.Replace("time=", String.Empty).Trim()).TotalSeconds / MOVIE(J).INPUT.FF_FORMAT.DURATION * 100
 
         ' ▶ GET CONVERSION FRAME RATE        
         RX = RX_FRAME.Match(outLine.Data)
@@ -349,7 +348,7 @@ Module M_OUTPUT
             Next
 
             ' ▶ STOP PROCESSING
-            INPUT_JOB_LIST_COUNT = c
+            INPUT_JOB_LIST_COUNT = FILE_INDEX
             BUTTONS(APP.NORMAL)
             FF_OUTPUT.Dispose()
             FF_OUTPUT = Nothing
@@ -382,7 +381,7 @@ Module M_OUTPUT
             Next
 
             ' ▶ STOP PROCESSING
-            INPUT_JOB_LIST_COUNT = c
+            INPUT_JOB_LIST_COUNT = FILE_INDEX
             BUTTONS(APP.NORMAL)
             FF_OUTPUT.Dispose()
             FF_OUTPUT = Nothing
@@ -410,35 +409,35 @@ Module M_OUTPUT
         ' ▶ ALL OUTPUTS HAVE BEEN COMPLETED
         J += 1
         ' J has moved past the last index, so no job is left to scan.
-        If J = c Then
+        If J = FILE_INDEX Then
 
             ' ▶ PUSH MESSAGE TO TOP SLIDER APP
             My.Computer.Audio.Play(My.Resources.notify_complete, AudioPlayMode.Background)
             T_SLIDER_START("BOX4  HAS  FINISHED")
 
             ' ▶ STOP PROCESSING
-            INPUT_JOB_LIST_COUNT = c
+            INPUT_JOB_LIST_COUNT = FILE_INDEX
             BUTTONS(APP.NORMAL)
             Exit Sub
 
         End If
 
         ' ▶ ALL OUTPUTS NOT YET COMPLETED, RESUME FROM OUTPUT
-        For I = J To c - 1
+        For I = J To FILE_INDEX - 1
             ' If no enabled job exists from J to the end, the queue finishes at the last index.
             If MOVIE(I).ENABLED = True Then
                 J = I
                 Exit For
 
             ' ▶ NO MORE TO BE DONE
-            ElseIf I = c - 1 Then
+            ElseIf I = FILE_INDEX - 1 Then
 
                 ' ▶ PUSH MESSAGE TO TOP SLIDER APP
                 My.Computer.Audio.Play(My.Resources.notify_complete, AudioPlayMode.Background)
                 T_SLIDER_START("BOX4  HAS  FINISHED")
 
                 ' ▶ STOP PROCESSING
-                INPUT_JOB_LIST_COUNT = c
+                INPUT_JOB_LIST_COUNT = FILE_INDEX
                 BUTTONS(APP.NORMAL)
                 Exit Sub
 
@@ -489,19 +488,17 @@ Module M_OUTPUT
                 ' ▶ AT LEAST ONE ENABLED SUBTITLE STREAM, CHECK OF OUTPUT IS MP4
                 Select Case MOVIE(J).OUTPUT.CONTAINER
 
-                    ' ▶ MP4
-                    Case 0
+                    ' ▶ MKV
+                    Case O_CONTAINER.MKV
 
-                        ' ▶ MP4 ONLY SUPPORTS "MOV_TEXT" SUBTITLES. FFMPEG MUST CONVERT ALL
-                        '   SUBTITLE STREAMS TO "MOV_TEXT" BEFORE PACKAGING INTO MP4 CONTAINER
+                        ' ▶ THE SUBTITLE DURATION IS FIXED FOR ANY ENABLED SUBTITLE STREAM
                         Return " -fix_sub_duration"
 
-                    ' ▶ MKV
+                    ' ▶ MP4
                     Case Else
 
-                        ' ▶ MKV SUPPORTS BITMAP SUBTITLES NATIVELY. IF NO ENABLED SUBTITLE
-                        '   STREAMS ARE BITMAP, THEN FFMPEG MUST CONVERT ALL SUBTITLE STREAMS
-                        '   MOV_TEXT, AND FIX SUBTITLE DURATION
+                        ' ▶ MP4 TAKES TEXT SUBTITLES ONLY, CONVERTED TO "MOV_TEXT". THE SUBTITLE
+                        '   DURATION IS FIXED ONLY WHEN THE ENABLED STREAM IS TEXT
                         If Not MOVIE(J).SUBTITLE(I).BITMAP Then Return " -fix_sub_duration"
                         Return String.Empty
 
@@ -526,8 +523,7 @@ Module M_OUTPUT
 
 
         ' ▶ BUILD CLI VIDEO SECTION
-        CLI_03_VIDEO = " -map 0:" + MOVIE(J).VIDEO.STREAM.ToString + " -c:v copy"
-        Return CLI_03_VIDEO
+        Return " -map 0:" + MOVIE(J).VIDEO.STREAM.ToString + " -c:v copy"
 
     End Function
     Private Function CLI_04_AUDIO() As String
@@ -567,10 +563,9 @@ Module M_OUTPUT
                     ' ▶ APPEND CLI INTEGER FOR CHANNELS
                     '        -2 for 2 channel stereo
                     Dim MAP As String = " -map 0:" + MOVIE(J).AUDIO(A).STREAM.ToString
-                    Dim CHANNELS As String = String.Empty
                     ' Stereo downmix. A stream copy gets no channel, bitrate or filter options,
                     ' because copied audio is not re-encoded.
-                    CHANNELS = " -ac 2"
+                    Dim CHANNELS As String = " -ac 2"
 
                     ' ▶ APPEND CLI INTEGER FOR BITRATE
                     Dim BPS As String = String.Empty
@@ -584,8 +579,8 @@ Module M_OUTPUT
 
                     ' ▶ APPEND CLI INTEGER FOR DAN (DYNAMIC AUDIO NORMALIZER)
                     Dim DAN As String = String.Empty
-                    ' The normalizer is added only when DAN is 0.
-                    If MOVIE(J).AUDIO(A).DAN = 0 Then DAN = " -filter:a " + Chr(34) + "dynaudnorm=p=0.90:n=false:s=10" + Chr(34)
+                    ' The normalizer is added only when DAN is ENABLED.
+                    If MOVIE(J).AUDIO(A).DAN = A_DAN.ENABLED Then DAN = " -filter:a " + Chr(34) + "dynaudnorm=p=0.90:n=false:s=10" + Chr(34)
 
                     ' ▶ APPEND CLI INTEGER FOR AUDIO
                     Select Case MOVIE(J).AUDIO(A).CODEC
@@ -620,9 +615,8 @@ Module M_OUTPUT
                     ' ▶ APPEND CLI INTEGER FOR CHANNELS
                     '        -2 for 2 channel stereo
                     Dim MAP As String = " -map 0:" + MOVIE(J).AUDIO(A).STREAM.ToString
-                    Dim CHANNELS As String = String.Empty
                     ' The ":a:N" specifiers address the Nth audio stream of the output.
-                    CHANNELS = " -ac:a:" + N.ToString + " 2"
+                    Dim CHANNELS As String = " -ac:a:" + N.ToString + " 2"
 
                     ' ▶ APPEND CLI INTEGER FOR BITRATE
                     Dim BPS As String = String.Empty
@@ -636,7 +630,7 @@ Module M_OUTPUT
 
                     ' ▶ APPEND CLI INTEGER FOR DAN (DYNAMIC AUDIO NORMALIZER)
                     Dim DAN As String = String.Empty
-                    If MOVIE(J).AUDIO(A).DAN = 0 Then DAN = " -filter:a:" + N.ToString + " " + Chr(34) + "dynaudnorm=p=0.90:n=false:s=10" + Chr(34)
+                    If MOVIE(J).AUDIO(A).DAN = A_DAN.ENABLED Then DAN = " -filter:a:" + N.ToString + " " + Chr(34) + "dynaudnorm=p=0.90:n=false:s=10" + Chr(34)
 
                     ' ▶ APPEND CLI INTEGER FOR AUDIO
                     Select Case MOVIE(J).AUDIO(A).CODEC
@@ -692,8 +686,8 @@ Module M_OUTPUT
                     Dim MAP As String = " -map 0:" + MOVIE(J).SUBTITLE(S).STREAM.ToString
                     Select Case MOVIE(J).OUTPUT.CONTAINER
 
-                        ' ▶ MKV (O_CONTAINER.MKV IS 0)
-                        Case 0
+                        ' ▶ MKV
+                        Case O_CONTAINER.MKV
                             Select Case MOVIE(J).SUBTITLE(S).CODEC_NAME_SHORT
                                 Case "mov_text" : Return MAP + " -c:s srt"
                                 Case Else : Return MAP + " -c:s copy"
@@ -734,8 +728,8 @@ Module M_OUTPUT
                     Dim MAP As String = " -map 0:" + MOVIE(J).SUBTITLE(S).STREAM.ToString
                     Select Case MOVIE(J).OUTPUT.CONTAINER
 
-                        ' ▶ MKV (O_CONTAINER.MKV IS 0)
-                        Case 0
+                        ' ▶ MKV
+                        Case O_CONTAINER.MKV
                             Select Case MOVIE(J).SUBTITLE(S).CODEC_NAME_SHORT
                                 ' The ":N" specifier addresses the Nth subtitle stream of the output.
                                 Case "mov_text" : MULTIPLE += MAP + " -c:s:" + N.ToString + " srt"

@@ -12,18 +12,10 @@ Module M_VARIABLES
         & "clone.AD"
 
     Public FF_LOG As New StringBuilder
-    Public c As Integer
     ''' <summary>
-    ''' The input routines' name for c: the job slot being scanned and the count of jobs added.
+    ''' The job slot being scanned and the count of jobs added.
     ''' </summary>
-    Public Property FILE_INDEX As Integer
-        Get
-            Return c
-        End Get
-        Set(value As Integer)
-            c = value
-        End Set
-    End Property
+    Public FILE_INDEX As Integer
     Public B4 As B4_SETTINGS
     Public PROFILE_GLOBAL As M_PROFILES.PROFILE
     Public INPUT_DIALOG_INDEX As Integer
