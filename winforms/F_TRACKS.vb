@@ -188,8 +188,6 @@ Public Class F_TRACKS
 
     Private Sub DISPLAY_TRACKS()
 
-        Dim RGB_ENABLED As Boolean = True
-
         ' Each control is placed at POS_TOP, and POS_TOP then moves down by that control's height
         ' plus a 2 px gap.
         Dim POS_TOP As Integer = 0
@@ -225,7 +223,7 @@ Public Class F_TRACKS
 
                 TRACK.AUDIO(C).B_TRACK.Text = " " & MOVIE(Tag).AUDIO(C).STREAM.ToString("0#")
                 Select Case MOVIE(Tag).AUDIO(C).ENABLED
-                    Case RGB_ENABLED
+                    Case True
                         TRACK.AUDIO(C).P_TRACK.BackColor = Color.FromArgb(50, 175, 50)
                     Case False
                         TRACK.AUDIO(C).P_TRACK.BackColor = Color.FromArgb(250, 50, 50)
@@ -278,7 +276,7 @@ Public Class F_TRACKS
                 TRACK.SUBTITLE(C).B_TRACK.Text = " " & MOVIE(Tag).SUBTITLE(C).STREAM.ToString("0#")
 
                 Select Case MOVIE(Tag).SUBTITLE(C).ENABLED
-                    Case RGB_ENABLED
+                    Case True
                         TRACK.SUBTITLE(C).P_TRACK.BackColor = Color.FromArgb(50, 175, 50)
                     Case False
                         TRACK.SUBTITLE(C).P_TRACK.BackColor = Color.FromArgb(250, 50, 50)
@@ -295,7 +293,7 @@ Public Class F_TRACKS
                 If MOVIE(Tag).SUBTITLE(C).DISPOSITION_DEFAULT = True Then TRACK.SUBTITLE(C).P_DEFAULT.Visible = True
 
                 Select Case MOVIE(Tag).SUBTITLE(C).DISPOSITION_FORCED
-                    Case RGB_ENABLED
+                    Case True
                         TRACK.SUBTITLE(C).L_FORCED.Text = "FORCED"
                     Case False
                         TRACK.SUBTITLE(C).L_FORCED.Text = String.Empty

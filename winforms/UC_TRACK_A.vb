@@ -6,7 +6,7 @@ Public Class UC_TRACK_A
 
     ' VARIABLES
     ' --- --- --- ---
-    Private CC_LIST() As Button : ' CONTEXT CLONES
+    Private CC_LIST() As Button ' CONTEXT CLONES
     Private CC_T As Integer ' TOP
     Private CC_B As Integer ' BOTTOM
     Private CC_L As Integer ' LEFT
@@ -15,31 +15,31 @@ Public Class UC_TRACK_A
     Private Sub L_INFO_MouseEnter(sender As Object, e As EventArgs) Handles L_INFO.MouseEnter
         ' F_TRACKS.Tag picks the movie and this row's Tag picks the audio track; every handler
         ' here relies on both.
-        TT_A.SetToolTip(L_INFO, M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).TITLE.ToUpper)
+        TT_A.SetToolTip(L_INFO, MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).TITLE.ToUpper)
     End Sub
     Private Sub B_TRACK_Click(sender As Object, e As EventArgs) Handles B_TRACK.Click
-        Dim EN As Boolean = M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).ENABLED
+        Dim EN As Boolean = MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).ENABLED
         Select Case EN
             Case True
-                M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).ENABLED = Not True
+                MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).ENABLED = False
                 ' Disabled shows red (250, 50, 50), enabled shows green (50, 175, 50).
-                P_TRACK.BackColor = Color.FromArgb(50 + 200, 50 + 0, 50 + 0)
+                P_TRACK.BackColor = Color.FromArgb(250, 50, 50)
             Case False
-                M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).ENABLED = Not False
-                P_TRACK.BackColor = Color.FromArgb(50 + 0, 50 + 125, 50 + 0)
+                MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).ENABLED = True
+                P_TRACK.BackColor = Color.FromArgb(50, 175, 50)
         End Select
     End Sub
     Private Sub B_CODEC_Click(sender As Object, e As EventArgs) Handles B_CODEC.Click
         ' Closes any open list first, so only one list is shown at a time.
         CC_CLEAR()
         Dim s As Button = CType(sender, Button)
-        ReDim CC_LIST(System.Linq.Enumerable.Count(M_ROUTINES.TXT_BUTTON.CODEC) - 1)
-        For i As Integer = 0 To System.Linq.Enumerable.Count(CC_LIST) - 1
+        ReDim CC_LIST(TXT_BUTTON.CODEC.Count - 1)
+        For i As Integer = 0 To CC_LIST.Count - 1
             CC_LIST(i) = New Button
             AddHandler CC_LIST(i).Click, AddressOf CC_CODEC
             AddHandler CC_LIST(i).MouseLeave, AddressOf CC_LIST_LEAVE
             CC_CLONE(s, i)
-            CC_LIST(i).Text = M_ROUTINES.TXT_BUTTON.CODEC(i).ToUpper
+            CC_LIST(i).Text = TXT_BUTTON.CODEC(i).ToUpper
             CC_LIST(i).Visible = True
             CC_LIST(i).Show()
             CC_LIST(i).BringToFront()
@@ -48,10 +48,10 @@ Public Class UC_TRACK_A
     End Sub
     Private Sub CC_CODEC(sender As Object, e As EventArgs)
         CC_CLEAR()
-        M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).CODEC = CType(CType(sender, Button).Tag, M_VARIABLES.A_CODEC)
-        B_CODEC.Text = M_ROUTINES.TXT_BUTTON.CODEC(M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).CODEC).ToUpper
-        Select Case M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).CODEC
-            Case M_VARIABLES.A_CODEC.COPY
+        MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).CODEC = CType(CType(sender, Button).Tag, A_CODEC)
+        B_CODEC.Text = TXT_BUTTON.CODEC(MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).CODEC).ToUpper
+        Select Case MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).CODEC
+            Case A_CODEC.COPY
                 B_BPS.Enabled = False
                 B_DAN.Enabled = False
             Case Else
@@ -59,7 +59,7 @@ Public Class UC_TRACK_A
                 B_DAN.Enabled = True
         End Select
 
-        Dim ACC As Boolean = M_ROUTINES.AUDIO_COMPATIBLE(F_TRACKS.Tag, Me.Tag)
+        Dim ACC As Boolean = AUDIO_COMPATIBLE(F_TRACKS.Tag, Me.Tag)
         ' Checked only after the codec is stored, since the check reads the track from
         ' M_VARIABLES; a mismatch turns the track number red.
         If Not ACC Then B_TRACK.ForeColor = Color.FromArgb(250, 50, 50) Else B_TRACK.ForeColor = Color.DarkGray
@@ -70,13 +70,13 @@ Public Class UC_TRACK_A
     Private Sub B_BPS_Click(sender As Object, e As EventArgs) Handles B_BPS.Click
         CC_CLEAR()
         Dim s As Button = CType(sender, Button)
-        ReDim CC_LIST(System.Linq.Enumerable.Count(M_ROUTINES.TXT_BUTTON.BPS) - 1)
-        For i As Integer = 0 To System.Linq.Enumerable.Count(CC_LIST) - 1
+        ReDim CC_LIST(TXT_BUTTON.BPS.Count - 1)
+        For i As Integer = 0 To CC_LIST.Count - 1
             CC_LIST(i) = New Button
             AddHandler CC_LIST(i).Click, AddressOf CC_BPS
             AddHandler CC_LIST(i).MouseLeave, AddressOf CC_LIST_LEAVE
             CC_CLONE(s, i)
-            CC_LIST(i).Text = M_ROUTINES.TXT_BUTTON.BPS(i).ToUpper
+            CC_LIST(i).Text = TXT_BUTTON.BPS(i).ToUpper
             CC_LIST(i).Visible = True
             CC_LIST(i).Show()
             CC_LIST(i).BringToFront()
@@ -85,24 +85,24 @@ Public Class UC_TRACK_A
     End Sub
     Private Sub CC_BPS(sender As Object, e As EventArgs)
         CC_CLEAR()
-        M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).BPS = CType(CType(sender, Button).Tag, M_VARIABLES.A_BPS)
-        B_BPS.Text = M_ROUTINES.TXT_BUTTON.BPS(M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).BPS).ToUpper
+        MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).BPS = CType(CType(sender, Button).Tag, A_BPS)
+        B_BPS.Text = TXT_BUTTON.BPS(MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).BPS).ToUpper
     End Sub
 
     Private Sub B_DAN_Click(sender As Object, e As EventArgs) Handles B_DAN.Click
         ' Only ENABLED and DISABLED are swapped; any other value is left as it is.
-        Select Case M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).DAN
-            Case M_VARIABLES.A_DAN.ENABLED : M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).DAN = M_VARIABLES.A_DAN.DISABLED
-            Case M_VARIABLES.A_DAN.DISABLED : M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).DAN = M_VARIABLES.A_DAN.ENABLED
+        Select Case MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).DAN
+            Case A_DAN.ENABLED : MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).DAN = A_DAN.DISABLED
+            Case A_DAN.DISABLED : MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).DAN = A_DAN.ENABLED
         End Select
-        B_DAN.Text = M_ROUTINES.TXT_BUTTON.DAN(M_VARIABLES.MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).DAN).ToUpper
+        B_DAN.Text = TXT_BUTTON.DAN(MOVIE(F_TRACKS.Tag).AUDIO(Me.Tag).DAN).ToUpper
     End Sub
 
     ' SUBS FOR CONTEXT MENU
     ' --- --- --- ---
     Private Sub CC_CLEAR()
         If CC_LIST IsNot Nothing Then
-            For i As Integer = 0 To System.Linq.Enumerable.Count(CC_LIST) - 1
+            For i As Integer = 0 To CC_LIST.Count - 1
                 RemoveHandler CC_LIST(i).MouseLeave, AddressOf CC_LIST_LEAVE
                 CC_LIST(i).Hide()
                 CC_LIST(i).Dispose()
@@ -119,7 +119,7 @@ Public Class UC_TRACK_A
         CC_LIST(i).FlatStyle = BUTTON.FlatStyle
         CC_LIST(i).FlatAppearance.BorderSize = BUTTON.FlatAppearance.BorderSize
         CC_LIST(i).Font = BUTTON.Font
-        CC_LIST(i).BackColor = Color.FromArgb(40 + 16, 40 + 16, 40 + 16)
+        CC_LIST(i).BackColor = Color.FromArgb(56, 56, 56)
         CC_LIST(i).ForeColor = Color.LightGray
         CC_LIST(i).TextAlign = ContentAlignment.MiddleCenter
         CC_LIST(i).Width = BUTTON.Width
@@ -135,7 +135,7 @@ Public Class UC_TRACK_A
         CC_T = BUTTON.Top
         ' Bounds are in this control's coordinates and cover every clone; four items of 25 give
         ' CC_T 0 and CC_B 100.
-        CC_B = CC_T + BUTTON.Height * System.Linq.Enumerable.Count(CC_LIST)
+        CC_B = CC_T + BUTTON.Height * CC_LIST.Count
     End Sub
     Private Sub CC_LIST_LEAVE(sender As Object, e As EventArgs)
         ' Moving from one clone to its neighbour stays inside the bounds and keeps the list open;
