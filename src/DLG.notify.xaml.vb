@@ -86,9 +86,7 @@ Partial Public Class DLG_NOTIFY : Inherits Window
             ' Environment.NewLine. The body wraps longer lines.
             Case MT.INPUT_MAXIMUM_FILES
                 DIALOG_TITLE.Content = "INPUT  MAXIMUM  FILES"
-                ' The 99 is written directly into this text and is not read from anywhere, so a
-                ' change to the job limit needs this line changed too.
-                DIALOG_TEXT_BODY.Text = String.Format("{0}" & Environment.NewLine & "{1}", "Maximum amount of files in job list (" & 99 & ") reached.", "Please start your current jobs before loading more.")
+                DIALOG_TEXT_BODY.Text = String.Format("{0}" & Environment.NewLine & "{1}", "Maximum amount of files in job list (" & JOB_MAXIMUM & ") reached.", "Please start your current jobs before loading more.")
             Case MT.INPUT_NO_FILES_IN_FOLDER
                 DIALOG_TITLE.Content = "INPUT  NO  FILES  IN  FOLDER"
                 DIALOG_TEXT_BODY.Text = String.Format("{0}" & Environment.NewLine & "{1}", "Your input folder contains no compatible files.", "Please choose a different folder and try again.")

@@ -1,4 +1,3 @@
-Imports BOX4.UC_GLOBAL_JOBINFO
 Imports System.IO
 Imports System.Windows
 Imports System.Windows.Media

@@ -135,8 +135,9 @@ Public Class MainWindow
     End Sub
 
     Private Sub LOAD_FILE()
-        ' J + 1 is the current job count, so loading is refused once 99 jobs exist (J = 98).
-        If J + 1 > 98 Then
+        ' J + 1 is the current job count, so loading is refused once JOB_MAXIMUM (99) jobs exist
+        ' (J = 98).
+        If J + 1 > JOB_MAXIMUM - 1 Then
             Dim message As _Message = New _Message()
             message.Owner = Application.Current.MainWindow
             message.Opacity = 0
@@ -175,7 +176,7 @@ Public Class MainWindow
     End Sub
 
     Private Sub LOAD_FOLDER()
-        If J + 1 > 98 Then
+        If J + 1 > JOB_MAXIMUM - 1 Then
             Dim message As _Message = New _Message()
             message.Owner = Application.Current.MainWindow
             message.Opacity = 0
@@ -197,7 +198,7 @@ Public Class MainWindow
                 If ext = ".mkv" OrElse ext = ".mp4" OrElse ext = ".mov" OrElse ext = ".mxf" OrElse ext = ".flv" OrElse ext = ".webm" Then
                     InputFileList.Add(filePath)
                     ' This stops after the 99th file, capping one scan at 99 files.
-                    If InputFileList.Count > 98 Then Exit For
+                    If InputFileList.Count > JOB_MAXIMUM - 1 Then Exit For
                 End If
             Next
         End Using
@@ -225,13 +226,13 @@ Public Class MainWindow
     End Sub
 
     Private Sub LISTBOX_JOBS_Drop(sender As Object, e As DragEventArgs) Handles LISTBOX_JOBS.Drop
-        Dim SearchSubFolders As Boolean = True
+        Dim ScanDroppedFolders As Boolean = True
 
         ' Drops are ignored while any load or conversion mode is active.
         If BOX4_MODE <> B4_MODE.NONE Then Exit Sub
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            If J + 1 > 98 Then
+            If J + 1 > JOB_MAXIMUM - 1 Then
                 Dim message As _Message = New _Message()
                 message.Owner = Application.Current.MainWindow
                 message.Opacity = 0
@@ -245,21 +246,20 @@ Public Class MainWindow
             Dim droppedItems As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             For Each item In droppedItems
                 ' The cap holds over all dropped items, folders included.
-                If InputFileList.Count > 98 Then Exit For
+                If InputFileList.Count > JOB_MAXIMUM - 1 Then Exit For
 
                 Select Case Directory.Exists(item)
 
                     Case True
-                        ' Dropped folders are scanned only at their top level, whatever this flag
-                        ' says.
-                        If SearchSubFolders = True Then
+                        ' Dropped folders are scanned only at their top level.
+                        If ScanDroppedFolders = True Then
                             For Each file In Directory.EnumerateFiles(item, "*.*", SearchOption.TopDirectoryOnly)
                                 Dim ext As String = Path.GetExtension(file).ToLower
                                 If ext = ".mkv" OrElse ext = ".mp4" OrElse ext = ".mov" OrElse ext = ".mxf" OrElse ext = ".flv" OrElse ext = ".webm" Then
                                     InputFileList.Add(file)
                                     ' This Exit For leaves only the file loop; the check at the
                                     ' top of the item loop then stops the remaining items.
-                                    If InputFileList.Count > 98 Then Exit For
+                                    If InputFileList.Count > JOB_MAXIMUM - 1 Then Exit For
                                 End If
                             Next
                         End If
@@ -269,7 +269,7 @@ Public Class MainWindow
                         If ext = ".mkv" OrElse ext = ".mp4" OrElse ext = ".mov" OrElse ext = ".mxf" OrElse ext = ".flv" OrElse ext = ".webm" Then
                             InputFileList.Add(item)
                             ' Here Exit For leaves the loop over dropped items.
-                            If InputFileList.Count > 98 Then Exit For
+                            If InputFileList.Count > JOB_MAXIMUM - 1 Then Exit For
                         End If
 
                 End Select

@@ -1,7 +1,4 @@
-Imports BOX4.GlobalClass
-Imports Xceed.Wpf.Toolkit
 Imports System.Windows.Media.Animation
-Imports Xceed.Wpf.Toolkit.PropertyGrid.Commands
 Imports System.Windows
 Imports System.Windows.Input
 
